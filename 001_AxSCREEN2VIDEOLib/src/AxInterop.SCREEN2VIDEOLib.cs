@@ -14,8 +14,9 @@ namespace AxSCREEN2VIDEOLib
     public class AxScreen2Video : System.Windows.Forms.AxHost
     {
         /// <summary>
-        /// Set only by AttachInterfaces. A null value means the control is not created yet or the
-        /// cast failed, and every member tests for that case.
+        /// Set by AttachInterfaces, or by CreateHandle where AxHost cannot host the control. A null
+        /// value means the control is not created yet or the cast failed, and every member tests
+        /// for that case.
         /// </summary>
         private SCREEN2VIDEOLib._DScreen2Video ocx;
         private AxScreen2VideoEventMulticaster eventMulticaster;
@@ -1036,8 +1037,36 @@ namespace AxSCREEN2VIDEOLib
         }
 
         /// <summary>
-        /// AxHost calls this once the underlying control exists; it is the only place ocx is
-        /// assigned.
+        /// Where AxHost cannot host the control (Mono's AxHost throws NotSupportedException), the
+        /// control is created by its ProgId instead and kept as ocx, with no window.
+        /// </summary>
+        protected override void CreateHandle()
+        {
+            try
+            {
+                base.CreateHandle();
+            }
+            catch (System.NotSupportedException)
+            {
+                if ((ocx == null))
+                {
+                    ocx = ((SCREEN2VIDEOLib._DScreen2Video)(Microsoft.VisualBasic.Interaction.CreateObject("SCREEN2VIDEO.Screen2VideoCtrl.1")));
+                }
+            }
+        }
+
+        protected override void SetVisibleCore(bool value)
+        {
+            // A control created by its ProgId has no window to show or hide.
+            if ((this.IsHandleCreated || (ocx == null)))
+            {
+                base.SetVisibleCore(value);
+            }
+        }
+
+        /// <summary>
+        /// AxHost calls this once the underlying control exists; apart from CreateHandle's
+        /// fallback, it is the only place ocx is assigned.
         /// </summary>
         protected override void AttachInterfaces()
         {

@@ -11,10 +11,10 @@ namespace SCREEN2VIDEOLib
     /// </summary>
     public enum MYOUTPUT
     {
-        AVI = 0,
-        WMV = 1,
-        SWF = 2,
-        FLV = 3,
+        mAVI = 0,
+        mWMV = 1,
+        mSWF = 2,
+        mFLV = 3,
     }
     /// <summary>
     /// Flag value 38 marks the coclass as creatable, licensed and a control, so creating it may
@@ -27,6 +27,228 @@ namespace SCREEN2VIDEOLib
     [ComImport]
     public class Screen2VideoClass : _DScreen2Video, Screen2Video, _DScreen2VideoEvents_Event
     {
+        [DispId(1)]
+        public virtual extern short VideoCompressor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] set;
+        }
+        [DispId(2)]
+        public virtual extern VideoCompressors VideoCompressors
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(2)] [return: MarshalAs(UnmanagedType.Interface)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(2)] [param: MarshalAs(UnmanagedType.Interface)] set;
+        }
+        [DispId(3)]
+        public virtual extern string FileName
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(3)] [return: MarshalAs(UnmanagedType.BStr)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(3)] [param: MarshalAs(UnmanagedType.BStr)] set;
+        }
+        [DispId(4)]
+        public virtual extern bool UseVideoCompressor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(4)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(4)] set;
+        }
+        [DispId(5)]
+        public virtual extern bool CaptureAudio
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(5)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(5)] set;
+        }
+        [DispId(6)]
+        public virtual extern short AudioCompressor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(6)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(6)] set;
+        }
+        [DispId(7)]
+        public virtual extern bool UseAudioCompressor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(7)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(7)] set;
+        }
+        [DispId(8)]
+        public virtual extern AudioCompressors AudioCompressors
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(8)] [return: MarshalAs(UnmanagedType.Interface)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(8)] [param: MarshalAs(UnmanagedType.Interface)] set;
+        }
+        [DispId(9)]
+        public virtual extern short WMVProfile
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(9)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(9)] set;
+        }
+        [DispId(10)]
+        public virtual extern WMVProfiles WMVProfiles
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(10)] [return: MarshalAs(UnmanagedType.Interface)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(10)] [param: MarshalAs(UnmanagedType.Interface)] set;
+        }
+        [DispId(11)]
+        public virtual extern string WMVCustomProfile
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(11)] [return: MarshalAs(UnmanagedType.BStr)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(11)] [param: MarshalAs(UnmanagedType.BStr)] set;
+        }
+        [DispId(12)]
+        public virtual extern short CaptureLeft
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(12)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(12)] set;
+        }
+        [DispId(13)]
+        public virtual extern short CaptureTop
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(13)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(13)] set;
+        }
+        [DispId(14)]
+        public virtual extern short CaptureWidth
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(14)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(14)] set;
+        }
+        [DispId(15)]
+        public virtual extern short CaptureHeight
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(15)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(15)] set;
+        }
+        [DispId(16)]
+        public virtual extern string LicenseKey
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(16)] [return: MarshalAs(UnmanagedType.BStr)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(16)] [param: MarshalAs(UnmanagedType.BStr)] set;
+        }
+        [DispId(17)]
+        public virtual extern bool CaptureCursor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(17)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(17)] set;
+        }
+        [DispId(18)]
+        public virtual extern short FPS
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(18)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(18)] set;
+        }
+        [DispId(19)]
+        public virtual extern AudioInputPins AudioInputPins
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(19)] [return: MarshalAs(UnmanagedType.Interface)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(19)] [param: MarshalAs(UnmanagedType.Interface)] set;
+        }
+        [DispId(20)]
+        public virtual extern short AudioInputPin
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(20)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(20)] set;
+        }
+        [DispId(21)]
+        public virtual extern short AudioDevice
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(21)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(21)] set;
+        }
+        [DispId(22)]
+        public virtual extern AudioDevices AudioDevices
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(22)] [return: MarshalAs(UnmanagedType.Interface)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(22)] [param: MarshalAs(UnmanagedType.Interface)] set;
+        }
+        [DispId(23)]
+        public virtual extern int CaptureHWND
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(23)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(23)] set;
+        }
+        [DispId(24)]
+        public virtual extern int SWFAudioBitrate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(24)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(24)] set;
+        }
+        [DispId(25)]
+        public virtual extern int SWFAudioChannels
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(25)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(25)] set;
+        }
+        [DispId(26)]
+        public virtual extern int SWFAudioSampleRate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(26)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(26)] set;
+        }
+        [DispId(27)]
+        public virtual extern short SWFOutputWidth
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(27)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(27)] set;
+        }
+        [DispId(28)]
+        public virtual extern short SWFOutputHeight
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(28)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(28)] set;
+        }
+        [DispId(29)]
+        public virtual extern int SWFVideoBitrate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(29)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(29)] set;
+        }
+        [DispId(30)]
+        public virtual extern MYOUTPUT OutputType
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(30)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(30)] set;
+        }
+        [DispId(31)]
+        public virtual extern int FLVAudioBitrate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(31)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(31)] set;
+        }
+        [DispId(32)]
+        public virtual extern int FLVAudioChannels
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(32)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(32)] set;
+        }
+        [DispId(33)]
+        public virtual extern int FLVAudioSampleRate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(33)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(33)] set;
+        }
+        [DispId(34)]
+        public virtual extern int FLVVideoBitrate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(34)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(34)] set;
+        }
+        [DispId(35)]
+        public virtual extern short FLVOutputHeight
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(35)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(35)] set;
+        }
+        [DispId(36)]
+        public virtual extern short FLVOutputWidth
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(36)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(36)] set;
+        }
+        [DispId(37)]
+        public virtual extern double AudioInputPinVolume
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(37)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(37)] set;
+        }
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(38)]
         public virtual extern bool Start();
@@ -116,6 +338,11 @@ namespace SCREEN2VIDEOLib
     [ComImport]
     public class VideoCompressorsClass : IVideoCompressors, VideoCompressors
     {
+        [DispId(1)]
+        public virtual extern short Count
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] get;
+        }
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(2)]
         public virtual extern short FindVideoCompressor([MarshalAs(UnmanagedType.BStr)] string strName);
@@ -137,6 +364,11 @@ namespace SCREEN2VIDEOLib
     [ComImport]
     public class WMVProfilesClass : IWMVProfiles, WMVProfiles
     {
+        [DispId(1)]
+        public virtual extern short Count
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] get;
+        }
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(2)]
         public virtual extern short FindWMVProfile([MarshalAs(UnmanagedType.BStr)] string strProfile);
@@ -155,6 +387,11 @@ namespace SCREEN2VIDEOLib
     [ComImport]
     public class AudioCompressorsClass : IAudioCompressors, AudioCompressors
     {
+        [DispId(1)]
+        public virtual extern short Count
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] get;
+        }
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(2)]
         public virtual extern short FindAudioCompressor([MarshalAs(UnmanagedType.BStr)] string strName);
@@ -174,6 +411,228 @@ namespace SCREEN2VIDEOLib
     [ComImport]
     public interface _DScreen2Video
     {
+        [DispId(1)]
+        short VideoCompressor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] set;
+        }
+        [DispId(2)]
+        VideoCompressors VideoCompressors
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(2)] [return: MarshalAs(UnmanagedType.Interface)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(2)] [param: MarshalAs(UnmanagedType.Interface)] set;
+        }
+        [DispId(3)]
+        string FileName
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(3)] [return: MarshalAs(UnmanagedType.BStr)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(3)] [param: MarshalAs(UnmanagedType.BStr)] set;
+        }
+        [DispId(4)]
+        bool UseVideoCompressor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(4)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(4)] set;
+        }
+        [DispId(5)]
+        bool CaptureAudio
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(5)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(5)] set;
+        }
+        [DispId(6)]
+        short AudioCompressor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(6)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(6)] set;
+        }
+        [DispId(7)]
+        bool UseAudioCompressor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(7)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(7)] set;
+        }
+        [DispId(8)]
+        AudioCompressors AudioCompressors
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(8)] [return: MarshalAs(UnmanagedType.Interface)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(8)] [param: MarshalAs(UnmanagedType.Interface)] set;
+        }
+        [DispId(9)]
+        short WMVProfile
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(9)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(9)] set;
+        }
+        [DispId(10)]
+        WMVProfiles WMVProfiles
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(10)] [return: MarshalAs(UnmanagedType.Interface)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(10)] [param: MarshalAs(UnmanagedType.Interface)] set;
+        }
+        [DispId(11)]
+        string WMVCustomProfile
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(11)] [return: MarshalAs(UnmanagedType.BStr)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(11)] [param: MarshalAs(UnmanagedType.BStr)] set;
+        }
+        [DispId(12)]
+        short CaptureLeft
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(12)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(12)] set;
+        }
+        [DispId(13)]
+        short CaptureTop
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(13)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(13)] set;
+        }
+        [DispId(14)]
+        short CaptureWidth
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(14)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(14)] set;
+        }
+        [DispId(15)]
+        short CaptureHeight
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(15)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(15)] set;
+        }
+        [DispId(16)]
+        string LicenseKey
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(16)] [return: MarshalAs(UnmanagedType.BStr)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(16)] [param: MarshalAs(UnmanagedType.BStr)] set;
+        }
+        [DispId(17)]
+        bool CaptureCursor
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(17)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(17)] set;
+        }
+        [DispId(18)]
+        short FPS
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(18)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(18)] set;
+        }
+        [DispId(19)]
+        AudioInputPins AudioInputPins
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(19)] [return: MarshalAs(UnmanagedType.Interface)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(19)] [param: MarshalAs(UnmanagedType.Interface)] set;
+        }
+        [DispId(20)]
+        short AudioInputPin
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(20)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(20)] set;
+        }
+        [DispId(21)]
+        short AudioDevice
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(21)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(21)] set;
+        }
+        [DispId(22)]
+        AudioDevices AudioDevices
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(22)] [return: MarshalAs(UnmanagedType.Interface)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(22)] [param: MarshalAs(UnmanagedType.Interface)] set;
+        }
+        [DispId(23)]
+        int CaptureHWND
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(23)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(23)] set;
+        }
+        [DispId(24)]
+        int SWFAudioBitrate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(24)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(24)] set;
+        }
+        [DispId(25)]
+        int SWFAudioChannels
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(25)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(25)] set;
+        }
+        [DispId(26)]
+        int SWFAudioSampleRate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(26)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(26)] set;
+        }
+        [DispId(27)]
+        short SWFOutputWidth
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(27)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(27)] set;
+        }
+        [DispId(28)]
+        short SWFOutputHeight
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(28)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(28)] set;
+        }
+        [DispId(29)]
+        int SWFVideoBitrate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(29)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(29)] set;
+        }
+        [DispId(30)]
+        MYOUTPUT OutputType
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(30)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(30)] set;
+        }
+        [DispId(31)]
+        int FLVAudioBitrate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(31)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(31)] set;
+        }
+        [DispId(32)]
+        int FLVAudioChannels
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(32)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(32)] set;
+        }
+        [DispId(33)]
+        int FLVAudioSampleRate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(33)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(33)] set;
+        }
+        [DispId(34)]
+        int FLVVideoBitrate
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(34)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(34)] set;
+        }
+        [DispId(35)]
+        short FLVOutputHeight
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(35)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(35)] set;
+        }
+        [DispId(36)]
+        short FLVOutputWidth
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(36)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(36)] set;
+        }
+        [DispId(37)]
+        double AudioInputPinVolume
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(37)] get;
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(37)] set;
+        }
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(38)]
         bool Start();
@@ -227,6 +686,11 @@ namespace SCREEN2VIDEOLib
     [ComImport]
     public interface IAudioCompressors
     {
+        [DispId(1)]
+        short Count
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] get;
+        }
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(2)]
         short FindAudioCompressor([MarshalAs(UnmanagedType.BStr)] string strName);
@@ -285,6 +749,11 @@ namespace SCREEN2VIDEOLib
     [ComImport]
     public interface IWMVProfiles
     {
+        [DispId(1)]
+        short Count
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] get;
+        }
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(2)]
         short FindWMVProfile([MarshalAs(UnmanagedType.BStr)] string strProfile);
@@ -326,6 +795,11 @@ namespace SCREEN2VIDEOLib
     [ComImport]
     public interface IVideoCompressors
     {
+        [DispId(1)]
+        short Count
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] get;
+        }
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(2)]
         short FindVideoCompressor([MarshalAs(UnmanagedType.BStr)] string strName);
@@ -368,5 +842,35 @@ namespace SCREEN2VIDEOLib
         [TypeLibFunc((short)1)]
         [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalType = "System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=2.0.0.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")]
         IEnumerator GetEnumerator();
+    }
+    /// <summary>
+    /// One entry of the AudioDevices collection, read through its Name.
+    /// </summary>
+    [Guid("816E7E1D-A7F4-41ED-8D8D-BB985EC2A001")]
+    [TypeLibType((short)4096)]
+    [InterfaceType((short)2)]
+    [ComImport]
+    public interface AudioDevice
+    {
+        [DispId(1)]
+        string Name
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] [return: MarshalAs(UnmanagedType.BStr)] get;
+        }
+    }
+    /// <summary>
+    /// One entry of the AudioInputPins collection, read through its Name.
+    /// </summary>
+    [Guid("0B20EB7B-5AA4-4016-9024-F7881AD26392")]
+    [TypeLibType((short)4096)]
+    [InterfaceType((short)2)]
+    [ComImport]
+    public interface AudioInputPin
+    {
+        [DispId(1)]
+        string Name
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)] [DispId(1)] [return: MarshalAs(UnmanagedType.BStr)] get;
+        }
     }
 }

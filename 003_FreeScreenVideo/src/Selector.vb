@@ -87,7 +87,7 @@ Friend Class Selector
         SavedStatus2 = 1
 
         'UPGRADE_WARNING: DateAndTime.Timer has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="9B7D5ADB-D8FE-4819-A36C-6DEDAF088CC7"'
-        Time1 = Timer
+        Time1 = DateAndTime.Timer
 
     End Sub
 
@@ -170,7 +170,7 @@ Friend Class Selector
         Dim TheHwnd As Integer
 
         'UPGRADE_WARNING: DateAndTime.Timer has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="9B7D5ADB-D8FE-4819-A36C-6DEDAF088CC7"'
-        Time2 = Timer
+        Time2 = DateAndTime.Timer
         Call SelectWindow(WindowFromMouse())
 
         ' Both times are rounded to whole seconds, so clicks are ignored for somewhere between 1

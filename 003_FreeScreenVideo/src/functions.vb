@@ -62,7 +62,7 @@ Module functions
             If Mid(data10, i, 1) = Chr(92) Then Exit While
             i = i - 1
         End While
-        modifchemin = Left(data10, i - 1)
+        modifchemin = Microsoft.VisualBasic.Left(data10, i - 1)
     End Function
 
     ''' <summary>

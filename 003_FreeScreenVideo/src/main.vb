@@ -4,6 +4,8 @@ Public Class main
 
     Public Declare Function GetAsyncKeyState Lib "user32.dll" (ByVal vKey As Integer) As Short
     Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Const vbKeyF9 As Integer = &H78
+    Const vbKeyF10 As Integer = &H79
 
     Private isPaused As Boolean
     Dim DateStart As DateTime
@@ -176,15 +178,15 @@ Public Class main
         LoadListVideos()
     End Sub
     ''' <summary>
-    ''' Returns everything up to and including the last backslash, for example "C:\v\a.flv" gives
-    ''' "C:\v\". A name with no backslash gives an empty string.
+    ''' Returns everything up to and including the last backslash or slash, for example "C:\v\a.flv"
+    ''' gives "C:\v\" and "/v/a.flv" gives "/v/". A name with neither gives an empty string.
     ''' </summary>
     Private Function getPathFromName(ByVal mFile As String) As String
         Dim i As Integer
         Dim res As String = New String("")
 
         For i = mFile.Length To 1 Step -1
-            If Mid$(mFile, i, 1) = "\" Then
+            If Mid$(mFile, i, 1) = "\" Or Mid$(mFile, i, 1) = "/" Then
                 res = Mid$(mFile, 1, i)
                 Exit For
             End If
@@ -257,7 +259,7 @@ Public Class main
             For i = 1 To Len(language.Langue(4))
                 If Mid$(language.Langue(4), i, 1) = "." Then
                     curlang = Mid(language.Langue(4), i - 2, 2)
-                    Dim xp As New System.Drawing.Bitmap(Application.StartupPath & "\lang\flags\" & curlang & ".png", True)
+                    Dim xp As New System.Drawing.Bitmap(IO.File.OpenRead(Application.StartupPath & "\lang\flags\" & curlang & ".png"), True)
                     ToolStripSplitButton2.Image = xp
                     ToolStripSplitButton2.Text = lang
                     Exit For
@@ -285,7 +287,7 @@ Public Class main
                                 curlang = Mid(language.Langue(4), i - 2, 2)
                                 ' If entry 4 has no dot, xp keeps the flag of the previous
                                 ' language file and that flag is shown for this item.
-                                xp = New System.Drawing.Bitmap(Application.StartupPath & "\lang\flags\" & curlang & ".png", True)
+                                xp = New System.Drawing.Bitmap(IO.File.OpenRead(Application.StartupPath & "\lang\flags\" & curlang & ".png"), True)
                                 Exit For
                             End If
                         Next
@@ -474,10 +476,10 @@ Public Class main
                 AxVideo.FLVOutputHeight = Val(FLVResolution(2))
 
                 'Set Audio Channel
-                If settings.FLVAudioChannel = "1" Then
+                If settings.FLVAudioChannel = "Mono" Then
                     AxVideo.FLVAudioChannels = 1
                 End If
-                If settings.FLVAudioChannel = "2" Then
+                If settings.FLVAudioChannel = "Stéréo" Then
                     AxVideo.FLVAudioChannels = 2
                 End If
                 SaveFileDialog1.Filter = "Flash Video (*.flv)|*.flv"
@@ -503,10 +505,10 @@ Public Class main
                 AxVideo.SWFOutputHeight = Val(SWFResolution(2))
 
                 'Set Audio Channel
-                If settings.SWFAudioChannel = "1" Then
+                If settings.SWFAudioChannel = "Mono" Then
                     AxVideo.SWFAudioChannels = 1
                 End If
-                If settings.SWFAudioChannel = "2" Then
+                If settings.SWFAudioChannel = "Stéréo" Then
                     AxVideo.SWFAudioChannels = 2
                 End If
                 SaveFileDialog1.Filter = "Flash (*.swf)|*.swf"
@@ -1086,15 +1088,15 @@ Public Class main
     End Sub
 
     ''' <summary>
-    ''' Returns the text after the last backslash, for example "C:\v\a.flv" gives "a.flv". A name
-    ''' with no backslash gives an empty string.
+    ''' Returns the text after the last backslash or slash, for example "C:\v\a.flv" or "/v/a.flv"
+    ''' gives "a.flv". A name with neither gives an empty string.
     ''' </summary>
     Private Function findNameFromPath(ByVal mPath As String) As String
         Dim i As Integer
         Dim res As String = New String("")
 
         For i = mPath.Length To 1 Step -1
-            If Mid$(mPath, i, 1) = "\" Then
+            If Mid$(mPath, i, 1) = "\" Or Mid$(mPath, i, 1) = "/" Then
                 res = Mid$(mPath, i + 1, mPath.Length - i)
 
                 Exit For
