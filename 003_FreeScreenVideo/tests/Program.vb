@@ -59,6 +59,11 @@ Public Module Program
     ''' <summary>Shows the main window, as the program's start does, unless it is open.</summary>
     Public Function Started() As main
         If Not MainForm.Visible Then
+            ' The WMV profiles go where the program reads them, as the installer puts them.
+            ini.getDefaultIniPath()
+            For Each profile As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Profileswmv"))
+                File.Copy(profile, ini.defaultLocation & Path.GetFileName(profile), True)
+            Next
             Dim app As Object = MyProject.Application
             app.GetType().GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(app, Nothing)
             MainForm.Show()

@@ -1,0 +1,134 @@
+Public Class RecordingTests
+    ''' <summary>Records the entire screen for a while, as Start then Stop on the toolbar do.</summary>
+    Private Shared Function RecordEntireScreen(ByVal form As main, ByVal file As String, ByVal seconds As Double) As String
+        form.EntireScreenCaptureToolStripMenuItem.PerformClick()
+        SaveAs = file
+        form.ToolStripButton1.PerformClick()
+        Assert.True(form.TmrElapsed.Enabled, "recording did not start: " & String.Join(" | ", Messages))
+        Pump(seconds)
+        form.ToolStripButton2.PerformClick()
+        Assert.False(form.TmrElapsed.Enabled)
+        Return form.ListView1.Items(form.ListView1.Items.Count - 1).Text
+    End Function
+
+    ''' <summary>
+    ''' Entire screen in each format: a name that exists is numbered, the file is written in the
+    ''' format and size that the settings give, and it joins the list with its format and size.
+    ''' </summary>
+    <Theory>
+    <InlineData("FLV", "flv", "codec_name=flv1", "width=320")>
+    <InlineData("SWF", "swf", "codec_name=flv1", "width=320")>
+    <InlineData("WMV", "asf", "codec_name=wmv2", "width=320")>
+    <InlineData("AVI", "avi", "codec_name=rawvideo", "width=1280")>
+    Public Sub EntireScreenRecordsInTheChosenFormat(ByVal format As String, ByVal container As String, ByVal codec As String, ByVal width As String)
+        Run(Sub()
+                Dim form As main = Started()
+                settings.FLVVideoSize = "320 x 240"
+                settings.SWFVideoSize = "320 x 240"
+                settings.WmvChoice = "2"
+                settings.WMVAdvanceIndex = 0
+                settings.AviVideoCodec = "No Compression"
+                settings.AviAudioCodec = "No Compression"
+                settings.CaptureAudio = "0"
+                For Each item As ToolStripItem In form.ToolStripSplitButton1.DropDownItems
+                    If item.Text = format Then item.PerformClick()
+                Next
+                Dim folder As String = NewFolder()
+                Dim name As String = Path.Combine(folder, "clip." & format.ToLower())
+                File.WriteAllText(name, "")
+                Dim listed As String = RecordEntireScreen(form, name, 2)
+                Assert.Equal(Path.Combine(folder, "clip(0)." & format.ToLower()), listed)
+                Dim info As String = Probe(listed)
+                Assert.Contains("format_name=" & container, info)
+                Assert.Contains(codec, info)
+                Assert.Contains(width, info)
+                Dim entry As ListViewItem = form.ListView1.Items(form.ListView1.Items.Count - 1)
+                Assert.Equal(format, entry.SubItems(1).Text)
+                Assert.Matches("^00:00:0[1-3]$", entry.SubItems(2).Text)
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Pause and Resume from the tray menu: the paused time is not in the video, and the elapsed
+    ''' time shows in the status bar while recording.
+    ''' </summary>
+    <Fact>
+    Public Sub PauseAndResumeLeaveThePauseOut()
+        Run(Sub()
+                Dim form As main = Started()
+                settings.FLVVideoSize = "320 x 240"
+                settings.CaptureAudio = "0"
+                form.ToolStripMenuItem2.PerformClick()
+                form.EntireScreenCaptureToolStripMenuItem.PerformClick()
+                SaveAs = Path.Combine(NewFolder(), "paused.flv")
+                form.ToolStripButton1.PerformClick()
+                Pump(1.5)
+                Assert.StartsWith(language.Langue(68) & " 00:00:0", form.ToolStripStatusLabel1.Text)
+                form.PauseToolStripMenuItem.PerformClick()
+                Assert.Equal(language.Langue(65), form.PauseToolStripMenuItem.Text)
+                Pump(3)
+                form.PauseToolStripMenuItem.PerformClick()
+                Pump(1.5)
+                form.StopToolStripMenuItem.PerformClick()
+                Dim info As String = Probe(form.ListView1.Items(form.ListView1.Items.Count - 1).Text)
+                Dim duration As Double = Double.Parse(info.Split({vbLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("duration=")).Substring(9), Globalization.CultureInfo.InvariantCulture)
+                Assert.InRange(duration, 2, 4.5)
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A start that cannot record gives False: the save dialog cancelled (no name), and settings
+    ''' that the recorder refuses, which the user is told of.
+    ''' </summary>
+    <Fact>
+    Public Sub RefusedStartGivesFalse()
+        Run(Sub()
+                Dim form As main = Started()
+                form.ToolStripMenuItem2.PerformClick()
+                SaveAs = Nothing
+                Assert.False(form.StartCapture(0, 0, 0, 320, 240))
+                Dim file As String = Path.Combine(NewFolder(), "refused.flv")
+                SaveAs = file
+                settings.FLVAudioSampleRate = "8000"
+                settings.CaptureAudio = "1"
+                settings.mDevice = form.AxVideo.AudioDevices.FindDeviceName(0)
+                form.AxVideo.RefreshAudioInputPin(0)
+                settings.mAudioPin = form.AxVideo.AudioInputPins.FindInputPinName(0)
+                Messages.Clear()
+                Try
+                    Assert.False(form.StartCapture(0, 0, 0, 320, 240))
+                Finally
+                    settings.FLVAudioSampleRate = "44100"
+                    settings.CaptureAudio = "0"
+                End Try
+                Assert.False(form.TmrElapsed.Enabled)
+                Assert.False(IO.File.Exists(file))
+                Pump(1, Function() Messages.Count > 0)
+                Assert.Contains(language.Langue(63), Messages)
+            End Sub)
+    End Sub
+
+    ''' <summary>Configuration's Mono or Stereo choice is the channel count of the FLV sound.</summary>
+    <Theory>
+    <InlineData("Mono", "channels=1")>
+    <InlineData("Stéréo", "channels=2")>
+    Public Sub FlvSoundHasTheChosenChannels(ByVal choice As String, ByVal channels As String)
+        Run(Sub()
+                Dim form As main = Started()
+                settings.FLVVideoSize = "320 x 240"
+                settings.FLVAudioChannel = choice
+                settings.CaptureAudio = "1"
+                settings.mDevice = form.AxVideo.AudioDevices.FindDeviceName(0)
+                form.AxVideo.RefreshAudioInputPin(0)
+                settings.mAudioPin = form.AxVideo.AudioInputPins.FindInputPinName(0)
+                form.ToolStripMenuItem2.PerformClick()
+                Try
+                    Dim info As String = Probe(RecordEntireScreen(form, Path.Combine(NewFolder(), "sound.flv"), 1.5))
+                    Assert.Contains("codec_type=audio", info)
+                    Assert.Contains(channels, info)
+                Finally
+                    settings.CaptureAudio = "0"
+                End Try
+            End Sub)
+    End Sub
+End Class
