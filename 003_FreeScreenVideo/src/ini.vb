@@ -20,7 +20,7 @@ Module ini
     Private Declare Function WritePrivateProfileString Lib _
       "kernel32" Alias "WritePrivateProfileStringA" _
       (ByVal lpApplicationName As String, ByVal lpKeyName _
-      As String, ByVal lpString As String, _
+      As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpString As String, _
       ByVal lpFileName As String) As Long
 
     Private Declare Function GetPrivateProfileSectionNames Lib "kernel32.dll" _

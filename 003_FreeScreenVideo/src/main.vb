@@ -586,8 +586,8 @@ Public Class main
 
             'If init folder not available set initial dir
             If Not settings.mInitDir = "" Then SaveFileDialog1.InitialDirectory = settings.mInitDir
-            'show save dialog
-            SaveFileDialog1.ShowDialog()
+            'show save dialog (cancelled, it gives no name)
+            If Not SaveFileDialog1.ShowDialog() = DialogResult.OK Then SaveFileDialog1.FileName = ""
             If Not SaveFileDialog1.FileName = "" Then
 
                 'remember folder in settings file

@@ -63,18 +63,21 @@ Public Class DataTests
         Run(Sub()
                 Dim form As main = Started()
                 Dim requests As New List(Of String)
-                Dim shown As New List(Of String)
+                Dim shown As New Dictionary(Of Integer, String)
                 Dim check As MethodInfo = GetType(main).GetMethod("myUpdate", BindingFlags.Instance Or BindingFlags.NonPublic)
+                Dim dialog As NewVersion = Global.FreeScreenVideo.My.MyProject.Forms.NewVersion
+                AddHandler dialog.VisibleChanged, Sub()
+                                                      If dialog.Visible Then shown(requests.Count) = dialog.TextBox1.Text
+                                                  End Sub
                 Dim answer As New System.Windows.Forms.Timer With {.Interval = 100}
                 AddHandler answer.Tick, Sub()
-                                            If Global.FreeScreenVideo.My.MyProject.Forms.NewVersion.Visible Then
-                                                shown.Add(Global.FreeScreenVideo.My.MyProject.Forms.NewVersion.TextBox1.Text)
-                                                Global.FreeScreenVideo.My.MyProject.Forms.NewVersion.Cancel_Button.PerformClick()
-                                            End If
+                                            If dialog.Visible Then dialog.Cancel_Button.PerformClick()
                                         End Sub
                 answer.Start()
                 Dim saved As IWebProxy = WebRequest.DefaultWebProxy
-                For Each published As String In {"9.9.9.9", Application.ProductVersion}
+                ' The program's own version, as Application.ProductVersion gives it to the program.
+                Dim version As String = GetType(main).Assembly.GetCustomAttribute(Of AssemblyInformationalVersionAttribute)().InformationalVersion
+                For Each published As String In {"9.9.9.9", version}
                     Dim listener As TcpListener = Serve(published & vbLf & "Faster recording" & vbLf & "New languages", requests)
                     WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:" & CType(listener.LocalEndpoint, IPEndPoint).Port)
                     Try
@@ -88,8 +91,8 @@ Public Class DataTests
                 answer.Stop()
                 Assert.Equal(2, requests.Count)
                 Assert.StartsWith("GET http://www.vendor.example/update/UpdateFreeScreen.txt", requests(0))
-                Assert.Equal(1, shown.Count)
-                Assert.Equal("Faster recording" & vbCrLf & "New languages" & vbCrLf, shown(0).Replace(vbLf, vbCrLf).Replace(vbCr & vbCrLf, vbCrLf))
+                Assert.Equal({1}, shown.Keys.ToArray())
+                Assert.Equal("Faster recording" & vbCrLf & "New languages" & vbCrLf, shown(1).Replace(vbLf, vbCrLf).Replace(vbCr & vbCrLf, vbCrLf))
             End Sub)
     End Sub
 

@@ -1,6 +1,7 @@
 Imports System.Reflection
 Imports System.Threading
 Imports System.Runtime.ExceptionServices
+Imports System.Runtime.InteropServices
 Imports FreeScreenVideo.My
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -20,9 +21,16 @@ Public Module Program
     ''' <summary>The texts of the message boxes that the user closed.</summary>
     Public ReadOnly Messages As New List(Of String)
 
+    ' Mono's Application.StartupPath is the folder of the command line's first argument, which
+    ' under the test host is the host's own folder; the program runs from its own folder.
+    <DllImport("__Internal")>
+    Private Function mono_runtime_set_main_args(ByVal argc As Integer, ByVal argv As String()) As Integer
+    End Function
+
     Public Sub Run(ByVal body As Action)
         SyncLock steps
             If uiThread Is Nothing Then
+                mono_runtime_set_main_args(1, {Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FreeScreenVideo.exe")})
                 uiThread = New Thread(Sub()
                                           For Each [step] As Action In steps.GetConsumingEnumerable()
                                               [step]()
@@ -84,7 +92,11 @@ Public Module Program
     End Function
 
     Private Function Field(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target)
+        Dim type As Type = target.GetType()
+        While type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic) Is Nothing
+            type = type.BaseType
+        End While
+        Return type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target)
     End Function
 
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs) Handles user.Tick

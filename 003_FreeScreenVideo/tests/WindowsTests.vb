@@ -99,8 +99,8 @@ Public Class WindowsTests
                     Assert.True(Pump(5, Function() form.TmrElapsed.Enabled), "the click did not start recording: " & String.Join(" | ", Messages))
                     Assert.Equal(target.Handle.ToInt32(), form.AxVideo.CaptureHWND)
                     Pump(1.5)
-                    form.ToolStripButton2.PerformClick()
                 Finally
+                    form.ToolStripButton2.PerformClick()
                     target.Close()
                 End Try
                 Dim info As String = Probe(form.ListView1.Items(form.ListView1.Items.Count - 1).Text)
