@@ -80,6 +80,13 @@ Public Module Program
         Return MainForm
     End Function
 
+    ''' <summary>Closes the main window, as the user ends the program.</summary>
+    Public Sub CloseMain()
+        Dim form As main = MainForm
+        form.Close()
+        Pump(3, Function() form.IsDisposed)
+    End Sub
+
     ''' <summary>Lets the program run for the given time, or until the condition holds.</summary>
     Public Function Pump(ByVal seconds As Double, Optional ByVal until As Func(Of Boolean) = Nothing) As Boolean
         Dim limit As DateTime = DateTime.Now.AddSeconds(seconds)
@@ -99,7 +106,22 @@ Public Module Program
         Return type.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(target)
     End Function
 
+    Private ReadOnly answers As New List(Of Func(Of Form, Boolean))
+
+    ''' <summary>The user's answer to the next form of that kind that the program shows.</summary>
+    Public Sub WhenShown(Of T As Form)(ByVal answer As Action(Of T))
+        answers.Add(Function(f As Form)
+                        If TypeOf f IsNot T Then Return False
+                        answer(CType(f, T))
+                        Return True
+                    End Function)
+    End Sub
+
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs) Handles user.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Visible).ToList()
+            Dim answered As Func(Of Form, Boolean) = answers.FirstOrDefault(Function(a) a(f))
+            If answered IsNot Nothing Then answers.Remove(answered)
+        Next
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
                 Messages.Add(CStr(Field(f, "msgbox_text")))

@@ -8,7 +8,7 @@ Public Class StartTests
     <Fact>
     Public Sub MainWindowStartsWithDefaultLanguageAndSettings()
         Run(Sub()
-                If MainForm.Visible Then MainForm.Close()
+                If MainForm.Visible Then CloseMain()
                 ini.getDefaultIniPath()
                 File.Delete(ini.pathToSave & "Config.ini")
                 Dim form As main = Started()
