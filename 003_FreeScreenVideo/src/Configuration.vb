@@ -4,9 +4,9 @@ Public Class Configuration
     Dim audiopin As AudioInputPin
     Dim loading As Boolean
     Private Sub Configuration_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The form is never closed, only hidden by the two buttons, so this one instance and its
-        ' filled lists are reused.
-        e.Cancel = True
+        ' The form is never disposed, only hidden by the two buttons, so this one instance and its
+        ' filled lists are reused. Shown modal, closing it only hides it and enables its owner again.
+        If Not Me.Modal Then e.Cancel = True
     End Sub
     Sub setLanguage()
         Me.Text = language.Langue(32)
@@ -248,7 +248,8 @@ Public Class Configuration
         settings.SaveSettings()
         main.checkLoadFormat()
         main.showFormatBar()
-        ' The form is hidden rather than closed, since FormClosing always cancels.
+        ' Shown modal, the dialog result closes it, which only hides it; shown modeless, it is hidden.
+        Me.DialogResult = DialogResult.OK
         Me.Visible = False
     End Sub
     Private Sub ComboFps_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboFps.SelectedIndexChanged
@@ -283,6 +284,7 @@ Public Class Configuration
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         main.checkLoadFormat()
         main.showFormatBar()
+        Me.DialogResult = DialogResult.Cancel
         Me.Visible = False
     End Sub
 

@@ -34,7 +34,7 @@ Public Class JobTests
                     Assert.Equal(New Rectangle(96, 96, 208, 158), Global.FreeScreenVideo.My.MyProject.Forms.ShowRegion.Bounds)
                     Pump(1.5)
                 Finally
-                    form.ToolStripButton2.PerformClick()
+                    form.StopToolStripMenuItem.PerformClick()
                 End Try
                 Dim info As String = Probe(Last(form).Text)
                 Assert.Contains("width=200", info)
@@ -61,6 +61,7 @@ Public Class JobTests
                                                 c.Button2.PerformClick()
                                             End Sub)
                 form.ToolStripStatusLabel1.PerformClick()
+                Assert.True(Pump(1, Function() form.Enabled), "the main window stays disabled")
                 Assert.Equal(2, lists(0))
                 Assert.Equal(2, lists(1))
                 Assert.True(lists(2) > 0 AndAlso lists(3) > 1)
@@ -95,7 +96,7 @@ Public Class JobTests
                 form.EntireScreenCaptureToolStripMenuItem.PerformClick()
                 form.ToolStripButton1.PerformClick()
                 Pump(1.5)
-                form.ToolStripButton2.PerformClick()
+                form.StopToolStripMenuItem.PerformClick()
                 Assert.Contains("Impossible to find your mic. Please verify in the settings.", Messages)
                 Assert.Equal("0", settings.CaptureAudio)
                 Assert.DoesNotContain("codec_type=audio", Probe(Last(form).Text))
@@ -130,7 +131,7 @@ Public Class JobTests
                     Assert.True(Pump(2, Function() overlay.Visible AndAlso overlay.Left = 512 AndAlso overlay.Top = 410), "no overlay by the pointer")
                     Xdotool("mouseup 1")
                 Finally
-                    form.ToolStripButton2.PerformClick()
+                    form.StopToolStripMenuItem.PerformClick()
                     settings.bDrawLeftClick = False
                 End Try
             End Sub)

@@ -1,12 +1,12 @@
 Public Class RecordingTests
-    ''' <summary>Records the entire screen for a while, as Start then Stop on the toolbar do.</summary>
+    ''' <summary>Records the entire screen for a while, with Start on the toolbar and Stop in the tray menu.</summary>
     Private Shared Function RecordEntireScreen(ByVal form As main, ByVal file As String, ByVal seconds As Double) As String
         form.EntireScreenCaptureToolStripMenuItem.PerformClick()
         SaveAs = file
         form.ToolStripButton1.PerformClick()
         Assert.True(form.TmrElapsed.Enabled, "recording did not start: " & String.Join(" | ", Messages))
         Pump(seconds)
-        form.ToolStripButton2.PerformClick()
+        form.StopToolStripMenuItem.PerformClick()
         Assert.False(form.TmrElapsed.Enabled)
         Return form.ListView1.Items(form.ListView1.Items.Count - 1).Text
     End Function

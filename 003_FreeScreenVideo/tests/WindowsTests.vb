@@ -100,7 +100,7 @@ Public Class WindowsTests
                     Assert.Equal(target.Handle.ToInt32(), form.AxVideo.CaptureHWND)
                     Pump(1.5)
                 Finally
-                    form.ToolStripButton2.PerformClick()
+                    form.StopToolStripMenuItem.PerformClick()
                     target.Close()
                 End Try
                 Dim info As String = Probe(form.ListView1.Items(form.ListView1.Items.Count - 1).Text)
