@@ -5,7 +5,8 @@ Imports System.Reflection
 ''' <summary>The languages, the update check and the web page for an FLV video.</summary>
 Public Class DataTests
     ''' <summary>
-    ''' Choosing French in the language menu changes the window's texts and is kept in Config.ini.
+    ''' Choosing French in the language menu changes the window's texts and is kept in Config.ini;
+    ''' "help us translate" tells where the language files are.
     ''' </summary>
     <Fact>
     Public Sub LanguageMenuChangesTheTextsAndIsRemembered()
@@ -22,6 +23,13 @@ Public Class DataTests
                     form.ToolStripSplitButton2.DropDownItems.OfType(Of ToolStripMenuItem)().First(Function(i) i.Text = "English").PerformClick()
                 End Try
                 Assert.Equal("Start", form.ToolStripButton1.Text)
+                Dim request As String = Nothing
+                WhenShown(Of translate)(Sub(t)
+                                            request = t.RichTextBox1.Text
+                                            t.Button1.PerformClick()
+                                        End Sub)
+                form.HelpUsToTranslateThisSoftwarteToolStripMenuItemToolStripMenuItem.PerformClick()
+                Assert.Contains("lang folder", request)
             End Sub)
     End Sub
 
