@@ -1,15 +1,5 @@
 ''' <summary>The jobs of the main window beside recording itself.</summary>
 Public Class JobTests
-    Private Shared Sub Xdotool(ByVal arguments As String)
-        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False})
-            p.WaitForExit()
-        End Using
-    End Sub
-
-    Private Shared Function Last(ByVal form As main) As ListViewItem
-        Return form.ListView1.Items(form.ListView1.Items.Count - 1)
-    End Function
-
     ''' <summary>
     ''' Selected Area: the screen shot overlay with the magnifier while dragging, then the frame
     ''' round the dragged rectangle and the recording of that area.
@@ -36,7 +26,7 @@ Public Class JobTests
                 Finally
                     form.StopToolStripMenuItem.PerformClick()
                 End Try
-                Dim info As String = Probe(Last(form).Text)
+                Dim info As String = Probe(LastVideo(form))
                 Assert.Contains("width=200", info)
                 Assert.Contains("height=150", info)
             End Sub)
@@ -87,19 +77,15 @@ Public Class JobTests
                 Dim form As main = Started()
                 settings.mDevice = ""
                 settings.mAudioPin = ""
-                settings.FLVVideoSize = "320 x 240"
-                form.ToolStripMenuItem2.PerformClick()
                 form.WithSoundToolStripMenuItem.PerformClick()
                 Assert.Equal("1", settings.CaptureAudio)
                 Messages.Clear()
-                SaveAs = Path.Combine(NewFolder(), "silent.flv")
-                form.EntireScreenCaptureToolStripMenuItem.PerformClick()
-                form.ToolStripButton1.PerformClick()
+                StartFlvRecording(form, "silent.flv")
                 Pump(1.5)
                 form.StopToolStripMenuItem.PerformClick()
                 Assert.Contains("Impossible to find your mic. Please verify in the settings.", Messages)
                 Assert.Equal("0", settings.CaptureAudio)
-                Assert.DoesNotContain("codec_type=audio", Probe(Last(form).Text))
+                Assert.DoesNotContain("codec_type=audio", Probe(LastVideo(form)))
             End Sub)
     End Sub
 
@@ -112,7 +98,6 @@ Public Class JobTests
         Run(Sub()
                 Dim form As main = Started()
                 settings.CaptureAudio = "0"
-                settings.FLVVideoSize = "320 x 240"
                 WhenShown(Of MouseDrawConfig)(Sub(d)
                                                   d.RadioButton2.Checked = True
                                                   d.CheckedListBox1.SetItemChecked(0, True)
@@ -121,10 +106,7 @@ Public Class JobTests
                 form.ToolStripDropDownButton1.PerformButtonClick()
                 Assert.True(settings.bDrawLeftClick)
                 Assert.Equal("1", settings.MouseMode)
-                form.ToolStripMenuItem2.PerformClick()
-                form.EntireScreenCaptureToolStripMenuItem.PerformClick()
-                SaveAs = Path.Combine(NewFolder(), "clicks.flv")
-                form.ToolStripButton1.PerformClick()
+                StartFlvRecording(form, "clicks.flv")
                 Dim overlay As MouseVision = Global.FreeScreenVideo.My.MyProject.Forms.MouseVision
                 Try
                     Xdotool("mousemove 500 400 mousedown 1")

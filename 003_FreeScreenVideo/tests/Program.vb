@@ -142,6 +142,30 @@ Public Module Program
         End If
     End Sub
 
+    ''' <summary>Presses keys and moves or clicks the pointer, as the user does.</summary>
+    Public Sub Xdotool(ByVal arguments As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Starts an FLV recording (320 x 240) of the entire screen from the toolbar, saved under the
+    ''' given name in a new folder.
+    ''' </summary>
+    Public Sub StartFlvRecording(ByVal form As main, ByVal name As String)
+        settings.FLVVideoSize = "320 x 240"
+        form.ToolStripMenuItem2.PerformClick()
+        form.EntireScreenCaptureToolStripMenuItem.PerformClick()
+        SaveAs = Path.Combine(NewFolder(), name)
+        form.ToolStripButton1.PerformClick()
+    End Sub
+
+    ''' <summary>The file of the last entry in the list of videos.</summary>
+    Public Function LastVideo(ByVal form As main) As String
+        Return form.ListView1.Items(form.ListView1.Items.Count - 1).Text
+    End Function
+
     ''' <summary>What ffprobe says of a video file: container, streams and duration.</summary>
     Public Function Probe(ByVal file As String) As String
         Dim info As New ProcessStartInfo("ffprobe", "-v error -show_entries format=format_name,duration:stream=codec_type,codec_name,width,height,channels -of default=nw=1 """ & file & """")

@@ -8,7 +8,7 @@ Public Class RecordingTests
         Pump(seconds)
         form.StopToolStripMenuItem.PerformClick()
         Assert.False(form.TmrElapsed.Enabled)
-        Return form.ListView1.Items(form.ListView1.Items.Count - 1).Text
+        Return LastVideo(form)
     End Function
 
     ''' <summary>
@@ -56,12 +56,8 @@ Public Class RecordingTests
     Public Sub PauseAndResumeLeaveThePauseOut()
         Run(Sub()
                 Dim form As main = Started()
-                settings.FLVVideoSize = "320 x 240"
                 settings.CaptureAudio = "0"
-                form.ToolStripMenuItem2.PerformClick()
-                form.EntireScreenCaptureToolStripMenuItem.PerformClick()
-                SaveAs = Path.Combine(NewFolder(), "paused.flv")
-                form.ToolStripButton1.PerformClick()
+                StartFlvRecording(form, "paused.flv")
                 Pump(1.5)
                 Assert.StartsWith(language.Langue(68) & " 00:00:0", form.ToolStripStatusLabel1.Text)
                 form.PauseToolStripMenuItem.PerformClick()
@@ -70,7 +66,7 @@ Public Class RecordingTests
                 form.PauseToolStripMenuItem.PerformClick()
                 Pump(1.5)
                 form.StopToolStripMenuItem.PerformClick()
-                Dim info As String = Probe(form.ListView1.Items(form.ListView1.Items.Count - 1).Text)
+                Dim info As String = Probe(LastVideo(form))
                 Dim duration As Double = Double.Parse(info.Split({vbLf}, StringSplitOptions.None).First(Function(l) l.StartsWith("duration=")).Substring(9), Globalization.CultureInfo.InvariantCulture)
                 Assert.InRange(duration, 2, 4.5)
             End Sub)

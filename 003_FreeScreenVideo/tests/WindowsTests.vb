@@ -3,12 +3,6 @@
 ''' keys, and the window selector.
 ''' </summary>
 Public Class WindowsTests
-    Private Shared Sub Xdotool(ByVal arguments As String)
-        Using p As Process = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False})
-            p.WaitForExit()
-        End Using
-    End Sub
-
     ''' <summary>
     ''' What SaveSettings writes, LoadSettings reads back after the module's values changed; a key
     ''' missing from the file keeps its default.
@@ -55,12 +49,8 @@ Public Class WindowsTests
     Public Sub F9PausesAndF10StopsARecording()
         Run(Sub()
                 Dim form As main = Started()
-                settings.FLVVideoSize = "320 x 240"
                 settings.CaptureAudio = "0"
-                form.ToolStripMenuItem2.PerformClick()
-                form.EntireScreenCaptureToolStripMenuItem.PerformClick()
-                SaveAs = Path.Combine(NewFolder(), "keys.flv")
-                form.ToolStripButton1.PerformClick()
+                StartFlvRecording(form, "keys.flv")
                 Assert.True(form.TmrElapsed.Enabled)
                 Xdotool("key F9")
                 Assert.True(Pump(2, Function() form.PauseToolStripMenuItem.Text = language.Langue(65)), "F9 did not pause")
@@ -70,7 +60,7 @@ Public Class WindowsTests
                 Finally
                     Xdotool("keyup F10")
                 End Try
-                Assert.True(File.Exists(form.ListView1.Items(form.ListView1.Items.Count - 1).Text))
+                Assert.True(File.Exists(LastVideo(form)))
             End Sub)
     End Sub
 
@@ -103,7 +93,7 @@ Public Class WindowsTests
                     form.StopToolStripMenuItem.PerformClick()
                     target.Close()
                 End Try
-                Dim info As String = Probe(form.ListView1.Items(form.ListView1.Items.Count - 1).Text)
+                Dim info As String = Probe(LastVideo(form))
                 Assert.Contains("width=400", info)
                 Assert.Contains("height=300", info)
             End Sub)
