@@ -205,11 +205,6 @@ intptr_t SetWindowsHookExA(int id, HOOKPROC proc, intptr_t hmod, unsigned int th
     return ++hook_handle;
 }
 
-intptr_t SetWindowsHookEx(int id, HOOKPROC proc, intptr_t hmod, unsigned int thread_id)
-{
-    return SetWindowsHookExA(id, proc, hmod, thread_id);
-}
-
 int UnhookWindowsHookEx(intptr_t h)
 {
     if (!hook_proc || h != hook_handle) return 0;
