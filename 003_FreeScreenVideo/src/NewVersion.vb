@@ -2,7 +2,7 @@ Public Class NewVersion
 
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OK_Button.Click
         Try
-            System.Diagnostics.Process.Start("http://www.vendor-downloads.example/appli/Setup_FreeScreenVideo.exe")
+            OpenWithDefaultProgram("http://www.vendor-downloads.example/appli/Setup_FreeScreenVideo.exe")
         Catch ex As Exception
 
         End Try

@@ -66,6 +66,18 @@ Module functions
     End Function
 
     ''' <summary>
+    ''' Opens a file, a folder or an address with the desktop's default program: on Unix through
+    ''' the desktop's opener, xdg-open, elsewhere through the shell.
+    ''' </summary>
+    Public Sub OpenWithDefaultProgram(ByVal target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start(New ProcessStartInfo("xdg-open", """" & target & """") With {.UseShellExecute = False})
+        Else
+            Process.Start(target)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' True when settings.AviVideoCodec matches the name of any installed video compressor. The
     ''' loop does not stop at a match, and with no compressors the result stays False.
     ''' </summary>

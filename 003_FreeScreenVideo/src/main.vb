@@ -162,7 +162,7 @@ Public Class main
             ini.EcrireINI("LAUNCH", "VALUE", "True")
 
             Try
-                System.Diagnostics.Process.Start("http://www.vendor.example/SetupSoft.php?soft=FreeScreenVideo&dealio=" & dealio)
+                OpenWithDefaultProgram("http://www.vendor.example/SetupSoft.php?soft=FreeScreenVideo&dealio=" & dealio)
             Catch ex As Exception
 
             End Try
@@ -949,7 +949,7 @@ Public Class main
     Private Sub LaunchVideoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LaunchVideoToolStripMenuItem.Click
         If Me.ListView1.SelectedItems.Count <= 0 Then Return
         Try
-            System.Diagnostics.Process.Start(Me.ListView1.SelectedItems(0).Text)
+            OpenWithDefaultProgram(Me.ListView1.SelectedItems(0).Text)
         Catch ex As Exception
             MsgBox(language.Langue(69), MsgBoxStyle.Information, "Free Screen To Video")
         End Try
@@ -996,7 +996,7 @@ Public Class main
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
         If Me.ListView1.SelectedItems.Count <= 0 Then Return
         Try
-            System.Diagnostics.Process.Start(Me.ListView1.SelectedItems(0).Text)
+            OpenWithDefaultProgram(Me.ListView1.SelectedItems(0).Text)
         Catch ex As Exception
             MsgBox(language.Langue(69), MsgBoxStyle.Information, "Free Screen To Video")
         End Try
@@ -1005,7 +1005,7 @@ Public Class main
     Private Sub OPenDirectoryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OPenDirectoryToolStripMenuItem.Click
         Try
             If Me.ListView1.SelectedItems.Count <= 0 Then Return
-            System.Diagnostics.Process.Start(getPathFromName(Me.ListView1.SelectedItems(0).Text))
+            OpenWithDefaultProgram(getPathFromName(Me.ListView1.SelectedItems(0).Text))
         Catch ex As Exception
         End Try
     End Sub
@@ -1032,7 +1032,7 @@ Public Class main
 
     Private Sub VisitHomePageToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VisitHomePageToolStripMenuItem.Click
         Try
-            System.Diagnostics.Process.Start("http://www.vendor.example/indexEn.html")
+            OpenWithDefaultProgram("http://www.vendor.example/indexEn.html")
         Catch ex As Exception
         End Try
     End Sub
@@ -1216,7 +1216,7 @@ Public Class main
         ' pressed.
         released = True
         TimerMouseAnim.Enabled = True
-        MouseVision.Opacity = CInt(settings.mOpacity)
+        MouseVision.Opacity = CInt(settings.mOpacity) / 100
         MouseVision.Width = 20
         MouseVision.Height = 20
         MouseVision.Visible = False

@@ -64,7 +64,7 @@ Module settings
         AviAudioCodec = "PCM"
         WMVDefault = "Windows Media 8 High Quality based VBR for Broadband"
         WMVAdvance = "Window Media Video/Audio 9 for 1024x768"
-        WMVAdvanceIndex = 1
+        WMVAdvanceIndex = 3
         WmvChoice = "2"
         CaptureAudio = "0"
         mDevice = ""

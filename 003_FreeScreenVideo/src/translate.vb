@@ -14,7 +14,7 @@ Public Class translate
 
         ' Any failure to open the folder is ignored, and the dialog still closes.
         Try
-            Process.Start(IO.Path.Combine(Application.StartupPath, "lang"))
+            OpenWithDefaultProgram(IO.Path.Combine(Application.StartupPath, "lang"))
         Catch ex As Exception
 
         End Try

@@ -91,7 +91,7 @@ Public Class JobTests
 
     ''' <summary>
     ''' Click effects chosen in MouseDrawConfig: a click during a recording shows the overlay
-    ''' beside the pointer.
+    ''' beside the pointer, at the chosen opacity.
     ''' </summary>
     <Fact>
     Public Sub ClickDuringRecordingShowsTheOverlay()
@@ -101,6 +101,7 @@ Public Class JobTests
                 WhenShown(Of MouseDrawConfig)(Sub(d)
                                                   d.RadioButton2.Checked = True
                                                   d.CheckedListBox1.SetItemChecked(0, True)
+                                                  d.NumericUpDown1.Value = 50
                                                   d.Button2.PerformClick()
                                               End Sub)
                 form.ToolStripDropDownButton1.PerformButtonClick()
@@ -112,16 +113,19 @@ Public Class JobTests
                     Xdotool("mousemove 500 400 mousedown 1")
                     Assert.True(Pump(2, Function() overlay.Visible AndAlso overlay.Left = 512 AndAlso overlay.Top = 410), "no overlay by the pointer")
                     Xdotool("mouseup 1")
+                    Assert.Equal(0.5, overlay.Opacity)
                 Finally
                     form.StopToolStripMenuItem.PerformClick()
                     settings.bDrawLeftClick = False
+                    settings.mOpacity = "80"
                 End Try
             End Sub)
     End Sub
 
     ''' <summary>
-    ''' The list of videos is kept across runs; an entry can be removed, a deleted file leaves the
-    ''' list, and the list can be cleared.
+    ''' The list of videos is kept across runs; an entry's video and its folder are opened with
+    ''' the desktop's opener, an entry can be removed, a deleted file leaves the list, and the
+    ''' list can be cleared.
     ''' </summary>
     <Fact>
     Public Sub ListOfVideosIsKeptAndEdited()
@@ -140,6 +144,11 @@ Public Class JobTests
                 Assert.Equal({"a.flv", "b.flv"}, form.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) Path.GetFileName(i.Text)).ToArray())
                 Assert.Equal("00:00:02", form.ListView1.Items(0).SubItems(2).Text)
                 form.ListView1.Items(0).Selected = True
+                Dim video As String = Path.Combine(folder, "a.flv")
+                form.LaunchVideoToolStripMenuItem.PerformClick()
+                Assert.True(Pump(3, Function() File.Exists(Opened) AndAlso File.ReadAllLines(Opened).Last() = video), "the video was not opened")
+                form.OPenDirectoryToolStripMenuItem.PerformClick()
+                Assert.True(Pump(3, Function() File.ReadAllLines(Opened).Last() = folder & "/"), "the folder was not opened")
                 form.RemoveThisFileFromListToolStripMenuItem.PerformClick()
                 Assert.Equal(1, form.ListView1.Items.Count)
                 Assert.True(File.Exists(Path.Combine(folder, "a.flv")))

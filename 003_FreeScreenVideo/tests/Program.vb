@@ -20,6 +20,8 @@ Public Module Program
     Public SaveAs As String
     ''' <summary>The texts of the message boxes that the user closed.</summary>
     Public ReadOnly Messages As New List(Of String)
+    ''' <summary>The targets that the program handed the desktop's opener, a line each.</summary>
+    Public ReadOnly Opened As String = Path.Combine(NewFolder(), "opened.txt")
 
     ' Mono's Application.StartupPath is the folder of the command line's first argument, which
     ' under the test host is the host's own folder; the program runs from its own folder.
@@ -31,6 +33,11 @@ Public Module Program
         SyncLock steps
             If uiThread Is Nothing Then
                 mono_runtime_set_main_args(1, {Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FreeScreenVideo.exe")})
+                ' The desktop's opener is a host program: a small xdg-open first on PATH notes its target.
+                Dim opener As String = NewFolder()
+                File.WriteAllText(Path.Combine(opener, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & Opened & "'" & vbLf)
+                Process.Start("chmod", "+x " & Path.Combine(opener, "xdg-open")).WaitForExit()
+                Environment.SetEnvironmentVariable("PATH", opener & ":" & Environment.GetEnvironmentVariable("PATH"))
                 uiThread = New Thread(Sub()
                                           For Each [step] As Action In steps.GetConsumingEnumerable()
                                               [step]()
@@ -168,7 +175,7 @@ Public Module Program
 
     ''' <summary>What ffprobe says of a video file: container, streams and duration.</summary>
     Public Function Probe(ByVal file As String) As String
-        Dim info As New ProcessStartInfo("ffprobe", "-v error -show_entries format=format_name,duration:stream=codec_type,codec_name,width,height,channels -of default=nw=1 """ & file & """")
+        Dim info As New ProcessStartInfo("ffprobe", "-v error -show_entries format=format_name,duration:stream=codec_type,codec_name,width,height,channels,sample_rate -of default=nw=1 """ & file & """")
         info.UseShellExecute = False
         info.RedirectStandardOutput = True
         Using p As Process = Process.Start(info)

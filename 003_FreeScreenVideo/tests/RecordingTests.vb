@@ -13,20 +13,20 @@ Public Class RecordingTests
 
     ''' <summary>
     ''' Entire screen in each format: a name that exists is numbered, the file is written in the
-    ''' format and size that the settings give, and it joins the list with its format and size.
+    ''' format and size that the settings give (WMV in the default profile, 1024x768), and it
+    ''' joins the list with its format and size.
     ''' </summary>
     <Theory>
     <InlineData("FLV", "flv", "codec_name=flv1", "width=320")>
     <InlineData("SWF", "swf", "codec_name=flv1", "width=320")>
-    <InlineData("WMV", "asf", "codec_name=wmv2", "width=320")>
+    <InlineData("WMV", "asf", "codec_name=wmv2", "width=1024")>
     <InlineData("AVI", "avi", "codec_name=rawvideo", "width=1280")>
     Public Sub EntireScreenRecordsInTheChosenFormat(ByVal format As String, ByVal container As String, ByVal codec As String, ByVal width As String)
         Run(Sub()
                 Dim form As main = Started()
+                settings.SetDefault()
                 settings.FLVVideoSize = "320 x 240"
                 settings.SWFVideoSize = "320 x 240"
-                settings.WmvChoice = "2"
-                settings.WMVAdvanceIndex = 0
                 settings.AviVideoCodec = "No Compression"
                 settings.AviAudioCodec = "No Compression"
                 settings.CaptureAudio = "0"
@@ -49,8 +49,8 @@ Public Class RecordingTests
     End Sub
 
     ''' <summary>
-    ''' Pause and Resume from the tray menu: the paused time is not in the video, and the elapsed
-    ''' time shows in the status bar while recording.
+    ''' Pause and Resume from the tray menu: the tray icon is shown with an icon, the paused time
+    ''' is not in the video, and the elapsed time shows in the status bar and the icon's tooltip.
     ''' </summary>
     <Fact>
     Public Sub PauseAndResumeLeaveThePauseOut()
@@ -60,6 +60,9 @@ Public Class RecordingTests
                 StartFlvRecording(form, "paused.flv")
                 Pump(1.5)
                 Assert.StartsWith(language.Langue(68) & " 00:00:0", form.ToolStripStatusLabel1.Text)
+                Assert.True(form.NotifyTray.Visible)
+                Assert.NotNull(form.NotifyTray.Icon)
+                Assert.StartsWith(language.Langue(68) & " 00:00:0", form.NotifyTray.Text)
                 form.PauseToolStripMenuItem.PerformClick()
                 Assert.Equal(language.Langue(65), form.PauseToolStripMenuItem.Text)
                 Pump(3)
@@ -73,8 +76,8 @@ Public Class RecordingTests
     End Sub
 
     ''' <summary>
-    ''' A start that cannot record gives False: the save dialog cancelled (no name), and settings
-    ''' that the recorder refuses, which the user is told of.
+    ''' A start that cannot record gives False: the save dialog cancelled (no name), and an input
+    ''' pin that the device lacks, which the recorder refuses and the user is told of.
     ''' </summary>
     <Fact>
     Public Sub RefusedStartGivesFalse()
@@ -85,16 +88,13 @@ Public Class RecordingTests
                 Assert.False(form.StartCapture(0, 0, 0, 320, 240))
                 Dim file As String = Path.Combine(NewFolder(), "refused.flv")
                 SaveAs = file
-                settings.FLVAudioSampleRate = "8000"
                 settings.CaptureAudio = "1"
                 settings.mDevice = form.AxVideo.AudioDevices.FindDeviceName(0)
-                form.AxVideo.RefreshAudioInputPin(0)
-                settings.mAudioPin = form.AxVideo.AudioInputPins.FindInputPinName(0)
+                settings.mAudioPin = "No such pin"
                 Messages.Clear()
                 Try
                     Assert.False(form.StartCapture(0, 0, 0, 320, 240))
                 Finally
-                    settings.FLVAudioSampleRate = "44100"
                     settings.CaptureAudio = "0"
                 End Try
                 Assert.False(form.TmrElapsed.Enabled)
@@ -104,15 +104,19 @@ Public Class RecordingTests
             End Sub)
     End Sub
 
-    ''' <summary>Configuration's Mono or Stereo choice is the channel count of the FLV sound.</summary>
+    ''' <summary>
+    ''' Configuration's Mono or Stereo choice is the channel count of the FLV sound, and a sample
+    ''' rate that the container does not hold is recorded at the nearest one it holds.
+    ''' </summary>
     <Theory>
-    <InlineData("Mono", "channels=1")>
-    <InlineData("Stéréo", "channels=2")>
-    Public Sub FlvSoundHasTheChosenChannels(ByVal choice As String, ByVal channels As String)
+    <InlineData("Mono", "16000", "channels=1", "sample_rate=11025")>
+    <InlineData("Stéréo", "44100", "channels=2", "sample_rate=44100")>
+    Public Sub FlvSoundHasTheChosenChannelsAndRate(ByVal choice As String, ByVal rate As String, ByVal channels As String, ByVal held As String)
         Run(Sub()
                 Dim form As main = Started()
                 settings.FLVVideoSize = "320 x 240"
                 settings.FLVAudioChannel = choice
+                settings.FLVAudioSampleRate = rate
                 settings.CaptureAudio = "1"
                 settings.mDevice = form.AxVideo.AudioDevices.FindDeviceName(0)
                 form.AxVideo.RefreshAudioInputPin(0)
@@ -122,7 +126,9 @@ Public Class RecordingTests
                     Dim info As String = Probe(RecordEntireScreen(form, Path.Combine(NewFolder(), "sound.flv"), 1.5))
                     Assert.Contains("codec_type=audio", info)
                     Assert.Contains(channels, info)
+                    Assert.Contains(held, info)
                 Finally
+                    settings.FLVAudioSampleRate = "44100"
                     settings.CaptureAudio = "0"
                 End Try
             End Sub)

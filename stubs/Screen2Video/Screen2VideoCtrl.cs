@@ -146,14 +146,14 @@ namespace SCREEN2VIDEO
                 case MYOUTPUT.mFLV:
                     video = string.Format("-c:v flv -b:v {0} -s {1}x{2}", FLVVideoBitrate, FLVOutputWidth, FLVOutputHeight);
                     audio = "-c:a libmp3lame -b:a " + FLVAudioBitrate;
-                    rate = FLVAudioSampleRate;
+                    rate = HeldRate(FLVAudioSampleRate, 11025, 22050, 44100, 48000);
                     channels = FLVAudioChannels;
                     partFormat = "flv";
                     break;
                 case MYOUTPUT.mSWF:
                     video = string.Format("-c:v flv -b:v {0} -s {1}x{2}", SWFVideoBitrate, SWFOutputWidth, SWFOutputHeight);
                     audio = "-c:a libmp3lame -b:a " + SWFAudioBitrate;
-                    rate = SWFAudioSampleRate;
+                    rate = HeldRate(SWFAudioSampleRate, 11025, 22050, 44100);
                     channels = SWFAudioChannels;
                     partFormat = "flv";
                     break;
@@ -197,6 +197,22 @@ namespace SCREEN2VIDEO
                 return false;
             }
             return true;
+        }
+
+        /// <summary>
+        /// The rate nearest the chosen one among those that the container holds with MP3 sound.
+        /// </summary>
+        private static int HeldRate(int chosen, params int[] held)
+        {
+            int nearest = held[0];
+            foreach (int rate in held)
+            {
+                if (Math.Abs(rate - chosen) < Math.Abs(nearest - chosen))
+                {
+                    nearest = rate;
+                }
+            }
+            return nearest;
         }
 
         /// <summary>
