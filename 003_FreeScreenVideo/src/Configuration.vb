@@ -59,6 +59,8 @@ Public Class Configuration
         Else
             If settings.mDevice <> "" Then
                 ComboAudio.Text = settings.mDevice
+                ' A saved device that is no longer listed falls back to the first one.
+                If ComboAudio.SelectedIndex < 0 Then ComboAudio.SelectedIndex = 0
             Else
                 ComboAudio.SelectedIndex = 0
             End If
@@ -189,14 +191,17 @@ Public Class Configuration
 
                 ComboDefaultWMV.Text = settings.WMVDefault
                 ' If the saved profile is not listed, the first profile is used, which needs at
-                ' least one WMV profile.
+                ' least one WMV profile. Both the control and the setting fall back, as for AVI.
                 If ComboDefaultWMV.Text <> settings.WMVDefault Then
                     ComboDefaultWMV.SelectedIndex = 0
+                    settings.WMVDefault = ComboDefaultWMV.Text
                 End If
 
                 ComboAdvancedWMV.Text = settings.WMVAdvance
                 If ComboAdvancedWMV.Text <> settings.WMVAdvance Then
                     ComboAdvancedWMV.Text = "Window Media Video/Audio 9 for 1024x768"
+                    settings.WMVAdvance = ComboAdvancedWMV.Text
+                    settings.WMVAdvanceIndex = ComboAdvancedWMV.SelectedIndex
                 End If
 
             Case "SWF"

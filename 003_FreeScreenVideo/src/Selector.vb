@@ -70,11 +70,11 @@ Friend Class Selector
         If rct.Bottom_Renamed < rct.Top_Renamed Then rct.Bottom_Renamed = rct.Top_Renamed
         hr2 = CreateRectRgnIndirect(rct)
         CombineRgn(hr1, hr1, hr2, RGN_DIFF)
-        SetWindowRgn(Me.Handle.ToInt32(), hr1, True)
+        ' Once set, the window's region is owned by the system, so it is deleted only on failure.
+        If SetWindowRgn(Me.Handle.ToInt32(), hr1, True) = 0 Then DeleteObject(hr1)
         ' Topmost without activation, so the frame floats over the target without taking focus
         ' from it.
         SetWindowPos(Me.Handle.ToInt32(), HWND_TOPMOST, Left_Renamed, Top_Renamed, Width_Renamed, Height_Renamed, SWP_NOACTIVATE Or SWP_SHOWWINDOW)
-        DeleteObject(hr1)
         DeleteObject(hr2)
         RendreFormTjsVisible(Me)
     End Sub
@@ -158,9 +158,8 @@ Friend Class Selector
         If rct.Bottom_Renamed < rct.Top_Renamed Then rct.Bottom_Renamed = rct.Top_Renamed
         hr2 = CreateRectRgnIndirect(rct)
         CombineRgn(hr1, hr1, hr2, RGN_DIFF)
-        SetWindowRgn(Me.Handle.ToInt32(), hr1, True)
+        If SetWindowRgn(Me.Handle.ToInt32(), hr1, True) = 0 Then DeleteObject(hr1)
         SetWindowPos(Me.Handle.ToInt32(), HWND_TOPMOST, WinRect.Left_Renamed, WinRect.Top_Renamed, WinRect.Right_Renamed - WinRect.Left_Renamed, WinRect.Bottom_Renamed - WinRect.Top_Renamed, SWP_NOACTIVATE Or SWP_SHOWWINDOW)
-        DeleteObject(hr1)
         DeleteObject(hr2)
     End Sub
 
@@ -174,8 +173,8 @@ Friend Class Selector
         Call SelectWindow(WindowFromMouse())
 
         ' Both times are rounded to whole seconds, so clicks are ignored for somewhere between 1
-        ' and 2 seconds after loading.
-        If Time2 - Time1 < 2 Then Exit Sub ' Pour eviter les effets de bord
+        ' and 2 seconds after loading. The Timer goes back to 0 at midnight, hence the wrap.
+        If (Time2 - Time1 + 86400) Mod 86400 < 2 Then Exit Sub ' Pour eviter les effets de bord
         ' UPGRADE_WARNING: GetKeyState has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="2EED02CB-5C0E-4DC1-AE94-4FAA3A30F51A"'
         If GetKeyState(1) <> SavedStatus Then
             SavedStatus = GetKeyState(1)
@@ -215,10 +214,10 @@ Friend Class Selector
 
         ' UPGRADE_WARNING: GetKeyState has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="2EED02CB-5C0E-4DC1-AE94-4FAA3A30F51A"'
         If GetKeyState(27) <> SavedStatus2 Then
-            ' Escape uses the same toggle logic, and only the released state with the low bit set
-            ' (1) cancels.
+            ' Escape uses the same toggle logic as the click, so each press cancels, whichever way
+            ' its toggle bit goes.
             SavedStatus2 = GetKeyState(27)
-            If SavedStatus2 = 1 Then
+            If SavedStatus2 = 1 Or SavedStatus2 = -128 Then
                 main.Visible = True
                 Me.Close()
             End If

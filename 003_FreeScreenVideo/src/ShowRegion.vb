@@ -79,11 +79,11 @@ Friend Class ShowRegion
 		hRgnInside = CreateRectRgnIndirect(SelectRect)
 		' Combine the outer RECT with the inner RECT to form the frame region.
 		CombineRgn(hRgnSelect, hRgnSelect, hRgnInside, RGN_DIFF)
-		' Set the window region of this form to the frame region.
-		SetWindowRgn(Me.Handle.ToInt32, hRgnSelect, True)
+		' Set the window region of this form to the frame region. Once set, the system owns it, so
+		' it is deleted here only when the call fails.
+		If SetWindowRgn(Me.Handle.ToInt32, hRgnSelect, True) = 0 Then DeleteObject(hRgnSelect)
 		' The form is placed topmost and shown without being activated, so it does not take focus.
 		SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, Left_Renamed, Top_Renamed, Width_Renamed, Height_Renamed, SWP_NOACTIVATE Or SWP_SHOWWINDOW)
-		DeleteObject(hRgnSelect)
 		DeleteObject(hRgnInside)
 		RendreFormTjsVisible(Me)
 	End Sub
@@ -143,11 +143,11 @@ Friend Class ShowRegion
         hRgnInside = CreateRectRgnIndirect(SelectRect)
         ' Combine the outer RECT with the inner RECT to form the frame region.
         CombineRgn(hRgnSelect, hRgnSelect, hRgnInside, RGN_DIFF)
-        ' Set the window region of this form to the frame region.
-        SetWindowRgn(Me.Handle.ToInt32, hRgnSelect, True)
+        ' Set the window region of this form to the frame region. Once set, the system owns it
+        ' (and deletes the region it replaces), so it is deleted here only when the call fails.
+        If SetWindowRgn(Me.Handle.ToInt32, hRgnSelect, True) = 0 Then DeleteObject(hRgnSelect)
         SetWindowPos(Me.Handle.ToInt32, HWND_TOPMOST, RepositionRect.Left_Renamed, RepositionRect.Top_Renamed, RepositionRect.Right_Renamed - RepositionRect.Left_Renamed, RepositionRect.Bottom_Renamed - RepositionRect.Top_Renamed, SWP_NOACTIVATE Or SWP_SHOWWINDOW)
-        ' Delete the created regions. Not doing so is a resource leak.
-        DeleteObject(hRgnSelect)
+        ' Delete the inner region, which the frame no longer needs. Not doing so is a resource leak.
         DeleteObject(hRgnInside)
 
     End Sub

@@ -338,7 +338,7 @@ Friend Class Zoom
 
             ' The pointer is over the window's top-left area, so move the window to the
             ' bottom-right corner to keep it out of the way.
-            If ptMouse.X < Me.Left + Me.ClientRectangle.Width + 8 And ptMouse.Y < VB6.PixelsToTwipsY(Me.Top) + Me.ClientRectangle.Height Then
+            If ptMouse.X < Me.Left + Me.ClientRectangle.Width + 8 And ptMouse.Y < Me.Top + Me.ClientRectangle.Height Then
                 '-- En haut à gauche est il on? — -- Yes On crée une fenêtre de zoom de l'autre coté de l'écran
                 Me.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(Screen.PrimaryScreen.Bounds.Width) - VB6.PixelsToTwipsX(Me.Width))
 

@@ -66,6 +66,7 @@ Friend Class frmCaptureRectangle
         Dim X As Single = EventArgs.X
         Dim Y As Single = EventArgs.Y
         mbDown = Button = 1
+        If myGraphics IsNot Nothing Then myGraphics.Dispose()
         myGraphics = CreateGraphics()
         Zoom.Show()
         ' All four markers collapse onto the click point, so a click without a drag gives a
@@ -176,5 +177,6 @@ Friend Class frmCaptureRectangle
             myGraphics.DrawLine(p, Line4.Left, Line4.Top, Line4.Width + nOldX, Line4.Top)
 
         End If
+        p.Dispose()
     End Sub
 End Class

@@ -63,7 +63,7 @@ Module ini
         Else
             defaultLocation = Application.StartupPath
             If defaultLocation.Substring(defaultLocation.Length - 1, 1) <> "\" Then defaultLocation = defaultLocation & "\"
-            defaultLocation = Application.StartupPath & "Profileswmv\"
+            defaultLocation = defaultLocation & "Profileswmv\"
             getDefaultIniPath = Application.StartupPath & "\Config.ini"
             pathToSave = Application.StartupPath
             If pathToSave.Substring(pathToSave.Length - 1, 1) <> "\" Then pathToSave = pathToSave & "\"
@@ -173,14 +173,14 @@ Module ini
             While retourSections <> -1
                 retourSections = contenu.IndexOf(Chr(0), i + 1)
                 ' Windows ends each name with a NUL and ends the list with an extra NUL. Two NULs
-                ' side by side therefore mark the end.
+                ' side by side therefore mark the end. A name is taken without its NUL.
                 If retourSections - i = 1 OrElse retourSections = -1 Then
 
                     Exit While
                 Else
                     Try
                         tableau.Add(contenu.Substring _
-                          (i + 1, (retourSections - i)))
+                          (i + 1, (retourSections - i - 1)))
                     Catch
                     End Try
 

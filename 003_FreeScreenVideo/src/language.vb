@@ -21,6 +21,7 @@ Module language
             Langue(c) = theline.ReadLine()
             c = c + 1
         End While
+        theline.Close()
 
     End Sub
 

@@ -3,12 +3,14 @@ Imports SCREEN2VIDEOLib
 Public Class main
 
     Public Declare Function GetAsyncKeyState Lib "user32.dll" (ByVal vKey As Integer) As Short
-    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
     Const vbKeyF9 As Integer = &H78
     Const vbKeyF10 As Integer = &H79
 
     Private isPaused As Boolean
     Dim DateStart As DateTime
+    Dim DatePause As DateTime
+    Dim F9Held As Boolean
     Private currentFormat As SCREEN2VIDEOLib.MYOUTPUT
     Private currentWMVDefaultProfile As String
     Private mCurrentFilename As String
@@ -63,7 +65,7 @@ Public Class main
                 item.Checked = True
                 item.ImageIndex = 0
                 item.SubItems(0).Text = array(0)
-                item.ToolTipText = AxVideo.FileName
+                item.ToolTipText = array(0)
 
 
                 Dim mysubitem As New ListViewItem.ListViewSubItem
@@ -261,7 +263,7 @@ Public Class main
                     curlang = Mid(language.Langue(4), i - 2, 2)
                     Dim xp As New System.Drawing.Bitmap(IO.File.OpenRead(Application.StartupPath & "\lang\flags\" & curlang & ".png"), True)
                     ToolStripSplitButton2.Image = xp
-                    ToolStripSplitButton2.Text = lang
+                    ToolStripSplitButton2.Text = Microsoft.VisualBasic.Left(lang, Len(lang) - 4)
                     Exit For
                 End If
             Next
@@ -802,6 +804,7 @@ Public Class main
     Private Sub PauseResume()
         If Me.isPaused = False Then
             Me.isPaused = True
+            DatePause = DateTime.Now()
             AxVideo.Pause()
             PauseToolStripMenuItem.Text = language.Langue(65)
             If settings.mballon = True Then
@@ -811,6 +814,8 @@ Public Class main
             End If
         Else
             Me.isPaused = False
+            ' The paused time is left out of the elapsed time, as it is out of the video.
+            DateStart = DateStart + (DateTime.Now() - DatePause)
             AxVideo.Resume()
             PauseToolStripMenuItem.Text = language.Langue(64)
         End If
@@ -824,6 +829,7 @@ Public Class main
 
     Private Sub TmrElapsed_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TmrElapsed.Tick
         Dim DateEnd As System.DateTime = DateTime.Now()
+        If Me.isPaused Then DateEnd = DatePause
         Dim tsp As TimeSpan = DateEnd - DateStart
         ' "##00" pads to two digits, for example 5 gives "05". tsp.Hours is only the hour part, so
         ' 25 hours shows as "01".
@@ -930,11 +936,13 @@ Public Class main
             TmrKeys.Enabled = False
             EndRecording()
         End If
-        ' The keys are polled at the timer interval, so holding F9 toggles pause on every tick
-        ' while it stays down.
-        If Not GetAsyncKeyState(vbKeyF9) = 0 Then
+        ' The keys are polled at the timer interval, so a held F9 toggles pause only on the tick
+        ' it goes down.
+        Dim F9State As Short = GetAsyncKeyState(vbKeyF9)
+        If Not F9State = 0 And Not F9Held Then
             PauseResume()
         End If
+        F9Held = F9State < 0
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
@@ -974,7 +982,8 @@ Public Class main
         If chkfiles = True Then Return
         chkfiles = True
         Try
-            For i = 0 To ListView1.Items.Count - 1
+            ' From the last entry back, so a removal shifts none of the entries still to check.
+            For i = ListView1.Items.Count - 1 To 0 Step -1
                 If Not System.IO.File.Exists(ListView1.Items(i).Text) Then
                     ListView1.Items.Item(i).Remove()
                 End If
@@ -1114,12 +1123,10 @@ Public Class main
 
         FileNameString = ""
 
-        ' Each UTF-8 byte becomes one character. ASCII names are unchanged, and a non-ASCII letter
-        ' becomes two or more characters.
+        ' The page is written in UTF-8, so the name's UTF-8 bytes are read back as UTF-8 and every
+        ' letter stays as it is in the file name.
         FileName = System.Text.Encoding.UTF8.GetBytes(OuputFile)
-        For I = 0 To UBound(FileName)
-            FileNameString = FileNameString & Microsoft.VisualBasic.Chr(FileName(I))
-        Next
+        FileNameString = System.Text.Encoding.UTF8.GetString(FileName)
 
         HTML = "<!DOCTYPE html PUBLIC ""-//W3C//DTD XHTML 1.0 Strict//EN"" ""http://www.w3.org/TR/xhtml1/DTD/xhtml1-strict.dtd"">" & vbNewLine
 
@@ -1144,8 +1151,8 @@ Public Class main
         HTML = HTML & "</style>" & vbNewLine
         HTML = HTML & "</head>" & vbNewLine
 
-        ' The visible caption uses the name as given, while the title and streamName use the
-        ' byte-mapped form.
+        ' The visible caption uses the name as given, and the title and streamName the same name
+        ' read back from its bytes.
         HTML = HTML & "<span class=""Style1"">" & OuputFile & " </span><br />" & vbNewLine
         HTML = HTML & "<object classid=""clsid:D27CDB6E-AE6D-11cf-96B8-444553540000"" codebase=""http://download.macromedia.com/pub/shockwave/cabs/flash/swflash.cab#version=7,0,0,0"" width=""" & Width & """ height=""" & Height & """ id=""FLVPlayer"">" & vbNewLine
         HTML = HTML & "  <param name=""movie"" value=""FLVPlayer.swf"" />" & vbNewLine

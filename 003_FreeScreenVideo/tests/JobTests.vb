@@ -35,6 +35,7 @@ Public Class JobTests
     ''' <summary>
     ''' The format menu sets the format bar and the summary; a click on the summary opens
     ''' Configuration, whose OK saves the settings file and whose Cancel leaves it as it was.
+    ''' Saved WMV profiles that are no longer listed give way to the ones the dialog shows.
     ''' </summary>
     <Fact>
     Public Sub FormatSummaryOpensConfigurationWhichSavesOnOkOnly()
@@ -43,9 +44,14 @@ Public Class JobTests
                 form.ToolStripMenuItemWMV.PerformClick()
                 Assert.Equal("WMV", form.ToolStripSplitButton1.Text)
                 Assert.StartsWith("WMV: ", form.ToolStripStatusLabel1.Text)
+                settings.WMVDefault = "Gone profile"
+                settings.WMVAdvance = "Gone advanced profile"
+                settings.WMVAdvanceIndex = 9
                 Dim lists As New List(Of Integer)
+                Dim shownProfiles As String() = Nothing
                 WhenShown(Of Configuration)(Sub(c)
                                                 lists.AddRange({c.ComboAudio.Items.Count, c.ComboPin.Items.Count, c.ComboDefaultWMV.Items.Count, c.ComboVideoCodec.Items.Count})
+                                                shownProfiles = {c.ComboDefaultWMV.Text, c.ComboAdvancedWMV.Text}
                                                 c.ComboVideo.Text = "FLV"
                                                 c.ComboFps.Text = "25"
                                                 c.Button2.PerformClick()
@@ -56,6 +62,8 @@ Public Class JobTests
                 Assert.Equal(2, lists(1))
                 Assert.True(lists(2) > 0 AndAlso lists(3) > 1)
                 Assert.Equal("25", ini.LireINI("Settings", "FPS"))
+                Assert.Equal({shownProfiles(0), "Window Media Video/Audio 9 for 1024x768", "3"}, {ini.LireINI("Settings", "WMVDefault"), ini.LireINI("Settings", "WMVAdvance"), ini.LireINI("Settings", "WMVAdvanceIndex")})
+                Assert.Equal("Window Media Video/Audio 9 for 1024x768", shownProfiles(1))
                 Assert.Equal("FLV", form.ToolStripSplitButton1.Text)
                 Assert.Contains("25 Fps", form.ToolStripStatusLabel1.Text)
                 WhenShown(Of Configuration)(Sub(c)

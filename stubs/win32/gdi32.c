@@ -61,13 +61,24 @@ int CombineRgn(int dest, int src1, int src2, int mode)
     return XRectInRegion(d, box.x, box.y, box.width, box.height) == RectangleIn ? SIMPLEREGION : COMPLEXREGION;
 }
 
+static Window owner[MAXRGN]; /* the window that holds region h as its own, else 0 */
+
 int DeleteObject(int h)
 {
     Region r = w32_region(h);
     if (!r) return 0;
     XDestroyRegion(r);
     rgn[h] = NULL;
+    owner[h] = 0;
     return 1;
+}
+
+void w32_give_region(Window w, int h)
+{
+    int i;
+    for (i = 1; i < MAXRGN; i++)
+        if (owner[i] == w && i != h) DeleteObject(i);
+    if (w32_region(h)) owner[h] = w;
 }
 
 /* The few libgdiplus calls used, looked up at run time. */

@@ -297,7 +297,8 @@ int SetWindowPos(int hwnd, int after, int x, int y, int cx, int cy, unsigned int
     return 1;
 }
 
-/* Cuts the top-level window to a copy of the region (coordinates from its top-left corner). */
+/* Cuts the top-level window to a copy of the region (coordinates from its top-left corner). As on
+   Windows, the window then owns the region, and the one it owned before is deleted. */
 int SetWindowRgn(int hwnd, int hrgn, int redraw)
 {
     Display *d = w32_display();
@@ -307,6 +308,7 @@ int SetWindowRgn(int hwnd, int hrgn, int redraw)
     w = toplevel(d, hwnd);
     if (r) XShapeCombineRegion(d, w, ShapeBounding, 0, 0, r, ShapeSet);
     else XShapeCombineMask(d, w, ShapeBounding, 0, 0, None, ShapeSet);
+    w32_give_region(w, hrgn);
     XFlush(d);
     return 1;
 }

@@ -16,5 +16,7 @@ Display *w32_display(void);
 int w32_ignore_error(Display *d, XErrorEvent *e);
 /* gdi32.c: the X region behind a region handle, or NULL. */
 Region w32_region(int h);
+/* gdi32.c: window w now owns region h, as after SetWindowRgn; the region it owned before is deleted. */
+void w32_give_region(Window w, int h);
 
 #endif
