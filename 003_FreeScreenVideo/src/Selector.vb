@@ -82,9 +82,9 @@ Friend Class Selector
 
     Private Sub Selector_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ' Starting from 1 means a first poll that already returns 1 is not seen as a change, so it
-        ' counts as neither a click nor Escape.
+        ' counts as no click. Escape starts from its state now, so any change of it is a press.
         SavedStatus = 1
-        SavedStatus2 = 1
+        SavedStatus2 = GetKeyState(27)
 
         'UPGRADE_WARNING: DateAndTime.Timer has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="9B7D5ADB-D8FE-4819-A36C-6DEDAF088CC7"'
         Time1 = DateAndTime.Timer
@@ -214,13 +214,11 @@ Friend Class Selector
 
         ' UPGRADE_WARNING: GetKeyState has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="2EED02CB-5C0E-4DC1-AE94-4FAA3A30F51A"'
         If GetKeyState(27) <> SavedStatus2 Then
-            ' Escape uses the same toggle logic as the click, so each press cancels, whichever way
-            ' its toggle bit goes.
+            ' Each press flips the toggle bit, so any change from the state at loading is a press,
+            ' and it cancels.
             SavedStatus2 = GetKeyState(27)
-            If SavedStatus2 = 1 Or SavedStatus2 = -128 Then
-                main.Visible = True
-                Me.Close()
-            End If
+            main.Visible = True
+            Me.Close()
         End If
     End Sub
 End Class
