@@ -1116,17 +1116,12 @@ Public Class main
     End Function
 
     Public Sub CreateHtmlPageForFLV(ByVal OuputFile As String, ByVal Width As String, ByVal Height As String, ByVal AutoPLay As Boolean, ByVal moutpoutpath As String)
-        Dim FileName() As Byte
         Dim FileNameString As String
-        Dim I As Integer
         Dim HTML As String
 
-        FileNameString = ""
-
-        ' The page is written in UTF-8, so the name's UTF-8 bytes are read back as UTF-8 and every
-        ' letter stays as it is in the file name.
-        FileName = System.Text.Encoding.UTF8.GetBytes(OuputFile)
-        FileNameString = System.Text.Encoding.UTF8.GetString(FileName)
+        ' The page is written in UTF-8, so the name goes in as it is and every letter stays as it
+        ' is in the file name.
+        FileNameString = OuputFile
 
         HTML = "<!DOCTYPE html PUBLIC ""-//W3C//DTD XHTML 1.0 Strict//EN"" ""http://www.w3.org/TR/xhtml1/DTD/xhtml1-strict.dtd"">" & vbNewLine
 
@@ -1151,8 +1146,7 @@ Public Class main
         HTML = HTML & "</style>" & vbNewLine
         HTML = HTML & "</head>" & vbNewLine
 
-        ' The visible caption uses the name as given, and the title and streamName the same name
-        ' read back from its bytes.
+        ' The visible caption, the title and streamName all use the name as given.
         HTML = HTML & "<span class=""Style1"">" & OuputFile & " </span><br />" & vbNewLine
         HTML = HTML & "<object classid=""clsid:D27CDB6E-AE6D-11cf-96B8-444553540000"" codebase=""http://download.macromedia.com/pub/shockwave/cabs/flash/swflash.cab#version=7,0,0,0"" width=""" & Width & """ height=""" & Height & """ id=""FLVPlayer"">" & vbNewLine
         HTML = HTML & "  <param name=""movie"" value=""FLVPlayer.swf"" />" & vbNewLine
