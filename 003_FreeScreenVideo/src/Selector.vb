@@ -84,7 +84,7 @@ Friend Class Selector
         ' Starting from 1 means a first poll that already returns 1 is not seen as a change, so it
         ' counts as no click. Escape starts from its state now, so any change of it is a press.
         SavedStatus = 1
-        SavedStatus2 = GetKeyState(27)
+        SavedStatus2 = GetKeyState(Keys.Escape)
 
         'UPGRADE_WARNING: DateAndTime.Timer has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="9B7D5ADB-D8FE-4819-A36C-6DEDAF088CC7"'
         Time1 = DateAndTime.Timer
@@ -176,8 +176,8 @@ Friend Class Selector
         ' and 2 seconds after loading. The Timer goes back to 0 at midnight, hence the wrap.
         If (Time2 - Time1 + 86400) Mod 86400 < 2 Then Exit Sub ' Pour eviter les effets de bord
         ' UPGRADE_WARNING: GetKeyState has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="2EED02CB-5C0E-4DC1-AE94-4FAA3A30F51A"'
-        If GetKeyState(1) <> SavedStatus Then
-            SavedStatus = GetKeyState(1)
+        If GetKeyState(Keys.LButton) <> SavedStatus Then
+            SavedStatus = GetKeyState(Keys.LButton)
             If SavedStatus = 1 Or SavedStatus = -128 Then
                 TheHwnd = WindowFromMouse()
                 System.Windows.Forms.Application.DoEvents()
@@ -213,10 +213,10 @@ Friend Class Selector
         End If
 
         ' UPGRADE_WARNING: GetKeyState has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="2EED02CB-5C0E-4DC1-AE94-4FAA3A30F51A"'
-        If GetKeyState(27) <> SavedStatus2 Then
+        If GetKeyState(Keys.Escape) <> SavedStatus2 Then
             ' Each press flips the toggle bit, so any change from the state at loading is a press,
             ' and it cancels.
-            SavedStatus2 = GetKeyState(27)
+            SavedStatus2 = GetKeyState(Keys.Escape)
             main.Visible = True
             Me.Close()
         End If
