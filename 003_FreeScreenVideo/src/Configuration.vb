@@ -42,10 +42,10 @@ Public Class Configuration
         setLanguage()
         'configure l'audio
         ComboAudio.Items.Clear()
-        Dim apr As AudioDevice
-        For Each apr In main.AxVideo.AudioDevices
-            ComboAudio.Items.Add(apr.Name)
-        Next apr
+        Dim device As AudioDevice
+        For Each device In main.AxVideo.AudioDevices
+            ComboAudio.Items.Add(device.Name)
+        Next device
         ' With no audio device, a placeholder entry is shown and audio capture is forced off.
         ' Selecting index 0 still runs ComboAudio_SelectedIndexChanged with that placeholder.
         If ComboAudio.Items.Count = 0 Then

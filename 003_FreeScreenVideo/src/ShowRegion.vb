@@ -92,7 +92,7 @@ Friend Class ShowRegion
 		SavedStatus2 = 1
 		Time1 = VB.Timer()
 	End Sub
-	Private Sub Selector_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
+	Private Sub ShowRegion_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
 		' These moves keep labels 1, 2 and 3 pinned to the right and bottom corners. For example,
 		' Width 200 with a 10-pixel label gives Left 190.
 		_Shape1_1.Left = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(Me.Width) - VB6.PixelsToTwipsX(_Shape1_1.Width))

@@ -93,7 +93,7 @@ Friend Class Zoom
     ''' <summary>
     ''' Milliseconds since the last redraw.
     ''' </summary>
-    Dim d As Integer
+    Dim msSinceRedraw As Integer
     ' **************************************************************************
     ' Name:            CreateCheckeredBrush
     ' Description:     Creates a two-color checkered brush and returns the
@@ -332,7 +332,7 @@ Friend Class Zoom
 
             ' Milliseconds since the last redraw. It goes up 40 per tick and is reset only when
             ' DoZoom runs.
-            d = d + tmrZoom.Interval
+            msSinceRedraw = msSinceRedraw + tmrZoom.Interval
 
             fResult = GetCursorPos(ptMouse)
 
@@ -353,16 +353,16 @@ Friend Class Zoom
 
             ' Redraw when the pointer moved, or at least every 250 ms, so screen changes under a
             ' still pointer still show.
-            If ptMouse.X <> mlOldX Or ptMouse.Y <> mlOldY Or d >= 250 Then
+            If ptMouse.X <> mlOldX Or ptMouse.Y <> mlOldY Or msSinceRedraw >= 250 Then
 
                 Call DoZoom(ptMouse)
 
-                If d >= 250 Then
+                If msSinceRedraw >= 250 Then
                 End If
 
 
                 ' Start the next 250 ms wait from this redraw.
-                d = 0
+                msSinceRedraw = 0
             End If
 
             ' Store the position on every tick, whether or not a redraw happened.

@@ -55,14 +55,14 @@ Module functions
     ''' Returns the text before the last backslash, without the backslash, so "C:\a\b.ini" gives
     ''' "C:\a". The input must contain a backslash.
     ''' </summary>
-    Public Function modifchemin(data10 As String)
+    Public Function modifchemin(fullPath As String)
         Dim i As Integer
-        i = Len(data10)
+        i = Len(fullPath)
         While i >= 1
-            If Mid(data10, i, 1) = Chr(92) Then Exit While
+            If Mid(fullPath, i, 1) = Chr(92) Then Exit While
             i = i - 1
         End While
-        modifchemin = Microsoft.VisualBasic.Left(data10, i - 1)
+        modifchemin = Microsoft.VisualBasic.Left(fullPath, i - 1)
     End Function
 
     ''' <summary>

@@ -15,13 +15,13 @@ Module language
 
 
         ReDim Langue(150)
-        Dim theline As StreamReader = File.OpenText(filename)
+        Dim reader As StreamReader = File.OpenText(filename)
         Dim c As Integer = 0
-        While theline.EndOfStream = False
-            Langue(c) = theline.ReadLine()
+        While reader.EndOfStream = False
+            Langue(c) = reader.ReadLine()
             c = c + 1
         End While
-        theline.Close()
+        reader.Close()
 
     End Sub
 
