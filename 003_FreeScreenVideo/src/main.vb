@@ -18,7 +18,7 @@ Public Class main
     Dim msize As String
 
     'Hook the mouse
-    Private coucou As UserActivityHook
+    Private mouseHook As UserActivityHook
     Private mouseAnimeElapsed As DateTime
     Private released As Boolean = False
 
@@ -185,7 +185,7 @@ Public Class main
     ''' </summary>
     Private Function getPathFromName(ByVal mFile As String) As String
         Dim i As Integer
-        Dim res As String = New String("")
+        Dim res As String = ""
 
         For i = mFile.Length To 1 Step -1
             If Mid$(mFile, i, 1) = "\" Or Mid$(mFile, i, 1) = "/" Then
@@ -251,7 +251,7 @@ Public Class main
             language.LoadLangue("English")
             ToolStripSplitButton2.Text = "English"
         Else
-            ' The stored value is the menu text plus ".lng" (see windowNewMenu_Click), so the last
+            ' The stored value is the menu text plus ".lng" (see languageMenuItem_Click), so the last
             ' four characters are cut to get the name back.
             language.LoadLangue(Microsoft.VisualBasic.Left(lang, Len(lang) - 4)) 'loadlang without .lng
             Dim curlang As String
@@ -261,8 +261,8 @@ Public Class main
             For i = 1 To Len(language.Langue(4))
                 If Mid$(language.Langue(4), i, 1) = "." Then
                     curlang = Mid(language.Langue(4), i - 2, 2)
-                    Dim xp As New System.Drawing.Bitmap(IO.File.OpenRead(Application.StartupPath & "\lang\flags\" & curlang & ".png"), True)
-                    ToolStripSplitButton2.Image = xp
+                    Dim flag As New System.Drawing.Bitmap(IO.File.OpenRead(Application.StartupPath & "\lang\flags\" & curlang & ".png"), True)
+                    ToolStripSplitButton2.Image = flag
                     ToolStripSplitButton2.Text = Microsoft.VisualBasic.Left(lang, Len(lang) - 4)
                     Exit For
                 End If
@@ -271,25 +271,25 @@ Public Class main
     End Sub
 
     Private Sub getAllLanguage()
-        Dim allfiles2 As String
+        Dim langFile As String
 
         Dim count As Integer = 0
-        Dim xp As System.Drawing.Image
+        Dim flag As System.Drawing.Image
         'liste des sous repertoires
-        allfiles2 = Dir$(Application.StartupPath & "\lang\", vbHidden Or vbSystem Or vbDirectory Or vbArchive)
-        While allfiles2 <> ""
-            If allfiles2 <> "." And allfiles2 <> ".." Then
-                If (GetAttr(Application.StartupPath & "\lang\" & allfiles2) And vbDirectory) <> FileAttribute.Directory Then
-                    If Microsoft.VisualBasic.Right(allfiles2, 3) = "lng" Then
-                        language.LoadLangue(Microsoft.VisualBasic.Left(allfiles2, Len(allfiles2) - 4))
+        langFile = Dir$(Application.StartupPath & "\lang\", vbHidden Or vbSystem Or vbDirectory Or vbArchive)
+        While langFile <> ""
+            If langFile <> "." And langFile <> ".." Then
+                If (GetAttr(Application.StartupPath & "\lang\" & langFile) And vbDirectory) <> FileAttribute.Directory Then
+                    If Microsoft.VisualBasic.Right(langFile, 3) = "lng" Then
+                        language.LoadLangue(Microsoft.VisualBasic.Left(langFile, Len(langFile) - 4))
 
                         Dim curlang As String
                         For i = 1 To Len(language.Langue(4))
                             If Mid$(language.Langue(4), i, 1) = "." Then
                                 curlang = Mid(language.Langue(4), i - 2, 2)
-                                ' If entry 4 has no dot, xp keeps the flag of the previous
+                                ' If entry 4 has no dot, flag keeps the flag of the previous
                                 ' language file and that flag is shown for this item.
-                                xp = New System.Drawing.Bitmap(IO.File.OpenRead(Application.StartupPath & "\lang\flags\" & curlang & ".png"), True)
+                                flag = New System.Drawing.Bitmap(IO.File.OpenRead(Application.StartupPath & "\lang\flags\" & curlang & ".png"), True)
                                 Exit For
                             End If
                         Next
@@ -305,9 +305,9 @@ Public Class main
                             auther = "By " & Trim(mysplitDI(1))
                         End If
 
-                        ' The menu text is the file name without ".lng". windowNewMenu_Click loads
+                        ' The menu text is the file name without ".lng". languageMenuItem_Click loads
                         ' and stores the language by this text.
-                        Dim item As New ToolStripMenuItem(Microsoft.VisualBasic.Left(allfiles2, Len(allfiles2) - 4), xp, AddressOf windowNewMenu_Click)
+                        Dim item As New ToolStripMenuItem(Microsoft.VisualBasic.Left(langFile, Len(langFile) - 4), flag, AddressOf languageMenuItem_Click)
                         item.ShortcutKeyDisplayString = auther
                         Me.ToolStripSplitButton2.DropDownItems.Add(item)
                     End If
@@ -317,11 +317,11 @@ Public Class main
             End If
 
 
-            allfiles2 = Dir$()
+            langFile = Dir$()
         End While
     End Sub
 
-    Private Sub windowNewMenu_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub languageMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         ' Cast the sender to an object of type MenuItem.
         Dim item As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
@@ -412,10 +412,9 @@ Public Class main
         ' checktoolbartext and the mode menu handlers keep that text in step with the current
         ' language.
         If ToolStripSplitMode.Text = language.Langue(54) Then
-            Dim b As Boolean = StartCapture(0, 0, 0, AxVideo.ScreenWidth, AxVideo.ScreenHeight)
             ' Only a failed full-screen start shows the window again. The other modes hand control
             ' to the area or window selector.
-            If b = False Then Me.Visible = True
+            If StartCapture(0, 0, 0, AxVideo.ScreenWidth, AxVideo.ScreenHeight) = False Then Me.Visible = True
         ElseIf ToolStripSplitMode.Text = language.Langue(56) Then
             ' Pending paint messages are processed and the code waits 500 ms after hiding the
             ' form, so the main window is gone from the screenshot.
@@ -423,7 +422,7 @@ Public Class main
             Sleep(500)
             Dim oScreenShot As FreeScreenVideo.ScreenShot.ScreenCapture
             oScreenShot = New FreeScreenVideo.ScreenShot.ScreenCapture()
-            Dim finalImg As System.Drawing.Image = CType(oScreenShot.CaptureScreen(), System.Drawing.Image)
+            Dim finalImg As System.Drawing.Image = oScreenShot.CaptureScreen()
             ' Select the area that you want to capture 
             Call frmCaptureRectangle.ShowPicture(finalImg)
         Else
@@ -526,8 +525,7 @@ Public Class main
 
                 'Set profile
                 If settings.WmvChoice = "1" Then
-                    Dim inum As Integer = AxVideo.WMVProfiles.FindWMVProfile(settings.WMVDefault)
-                    AxVideo.WMVProfile = inum
+                    AxVideo.WMVProfile = AxVideo.WMVProfiles.FindWMVProfile(settings.WMVDefault)
                 Else
                     ' Only indexes 0 to 5 select a profile file. Any other index leaves
                     ' WMVCustomProfile as it was.
@@ -669,8 +667,8 @@ Public Class main
                     ' The setting is an integer divided by 10, for example "7" gives 0.7.
                     ' Non-numeric text throws and ends in the Catch below with the error message.
                     Dim iVolume As Integer = CInt(settings.mAudioVolume)
-                    Dim dVolume As Double = Math.Round(CType(iVolume, Decimal), 1) / 10
-                    AxVideo.AudioInputPinVolume = CDbl(dVolume)
+                    Dim dVolume As Double = Math.Round(iVolume, 1) / 10
+                    AxVideo.AudioInputPinVolume = dVolume
                 End If
 
                 '###########################################################
@@ -686,8 +684,7 @@ Public Class main
 
                 ' DateStart is set only after Start succeeds. TmrElapsed being enabled is the
                 ' "recording" flag read by EndRecording and TmrKeys.
-                Dim boolRes As Boolean = AxVideo.Start()
-                If boolRes Then
+                If AxVideo.Start() Then
                     DateStart = System.DateTime.Now()
                     Me.TmrElapsed.Enabled = True
                     ' TmrKeys is disabled when F10 stops a recording, so it is turned back on for
@@ -854,7 +851,7 @@ Public Class main
         showFormatBar()
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemWMV.Click
+    Private Sub ToolStripMenuItemWMV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemWMV.Click
         ToolStripSplitButton1.Text = "WMV"
         settings.mFormat = "WMV"
         currentFormat = MYOUTPUT.mWMV
@@ -1102,7 +1099,7 @@ Public Class main
     ''' </summary>
     Private Function findNameFromPath(ByVal mPath As String) As String
         Dim i As Integer
-        Dim res As String = New String("")
+        Dim res As String = ""
 
         For i = mPath.Length To 1 Step -1
             If Mid$(mPath, i, 1) = "\" Or Mid$(mPath, i, 1) = "/" Then
@@ -1115,20 +1112,15 @@ Public Class main
         Return res
     End Function
 
-    Public Sub CreateHtmlPageForFLV(ByVal OuputFile As String, ByVal Width As String, ByVal Height As String, ByVal AutoPLay As Boolean, ByVal moutpoutpath As String)
-        Dim FileNameString As String
+    Public Sub CreateHtmlPageForFLV(ByVal outputFile As String, ByVal Width As String, ByVal Height As String, ByVal AutoPLay As Boolean, ByVal outputPath As String)
         Dim HTML As String
-
-        ' The page is written in UTF-8, so the name goes in as it is and every letter stays as it
-        ' is in the file name.
-        FileNameString = OuputFile
 
         HTML = "<!DOCTYPE html PUBLIC ""-//W3C//DTD XHTML 1.0 Strict//EN"" ""http://www.w3.org/TR/xhtml1/DTD/xhtml1-strict.dtd"">" & vbNewLine
 
         HTML = HTML & "<html xmlns=""http://www.w3.org/1999/xhtml"" lang=""en"">" & vbNewLine
 
         HTML = HTML & "<head>" & vbNewLine
-        HTML = HTML & "<title>" & FileNameString & "</title>" & vbNewLine
+        HTML = HTML & "<title>" & outputFile & "</title>" & vbNewLine
         HTML = HTML & "<meta http-equiv=""Content-Type"" content=""text/html; charset=UTF-8"" />" & vbNewLine
         HTML = HTML & "<!-- Stye Sheet -->" & vbNewLine
         HTML = HTML & "<style type=""text/css"">" & vbNewLine
@@ -1147,7 +1139,7 @@ Public Class main
         HTML = HTML & "</head>" & vbNewLine
 
         ' The visible caption, the title and streamName all use the name as given.
-        HTML = HTML & "<span class=""Style1"">" & OuputFile & " </span><br />" & vbNewLine
+        HTML = HTML & "<span class=""Style1"">" & outputFile & " </span><br />" & vbNewLine
         HTML = HTML & "<object classid=""clsid:D27CDB6E-AE6D-11cf-96B8-444553540000"" codebase=""http://download.macromedia.com/pub/shockwave/cabs/flash/swflash.cab#version=7,0,0,0"" width=""" & Width & """ height=""" & Height & """ id=""FLVPlayer"">" & vbNewLine
         HTML = HTML & "  <param name=""movie"" value=""FLVPlayer.swf"" />" & vbNewLine
         HTML = HTML & "  <param name=""salign"" value=""lt"" />" & vbNewLine
@@ -1156,28 +1148,28 @@ Public Class main
         HTML = HTML & "  <param name=""allowfullscreen"" value=""true"" />" & vbNewLine
         ' streamName is relative, so the page, the video and the player must sit in the same
         ' folder.
-        HTML = HTML & "  <param name=""FlashVars"" value=""&MM_ComponentVersion=1&skinName=Skin&streamName=" & FileNameString & "&autoPlay=false&autoRewind=false"" />" & vbNewLine
+        HTML = HTML & "  <param name=""FlashVars"" value=""&MM_ComponentVersion=1&skinName=Skin&streamName=" & outputFile & "&autoPlay=false&autoRewind=false"" />" & vbNewLine
 
-        HTML = HTML & "  <embed src=""FLVPlayer.swf"" flashvars=""&MM_ComponentVersion=1&skinName=Skin&streamName=" & FileNameString & "&autoPlay=false&autoRewind=false"" quality=""high"" scale=""noscale"" width=""" & Width & """ height=""" & Height & """ name=""FLVPlayer"" salign=""LT"" type=""application/x-shockwave-flash"" pluginspage=""http://www.macromedia.com/go/getflashplayer"" />" & vbNewLine
+        HTML = HTML & "  <embed src=""FLVPlayer.swf"" flashvars=""&MM_ComponentVersion=1&skinName=Skin&streamName=" & outputFile & "&autoPlay=false&autoRewind=false"" quality=""high"" scale=""noscale"" width=""" & Width & """ height=""" & Height & """ name=""FLVPlayer"" salign=""LT"" type=""application/x-shockwave-flash"" pluginspage=""http://www.macromedia.com/go/getflashplayer"" />" & vbNewLine
         HTML = HTML & "</object>" & vbNewLine
         HTML = HTML & "</body>" & vbNewLine
         HTML = HTML & "</html>"
 
         ' Ensures a trailing backslash before the file name is appended.
-        If Not Microsoft.VisualBasic.Right(moutpoutpath, 1) = "\" Then
-            moutpoutpath = moutpoutpath & "\"
+        If Not Microsoft.VisualBasic.Right(outputPath, 1) = "\" Then
+            outputPath = outputPath & "\"
         End If
 
         Dim file As System.IO.StreamWriter
         ' For example, "a.flv" produces "a.flv.html".
-        file = System.IO.File.CreateText(moutpoutpath & OuputFile & ".html")
+        file = System.IO.File.CreateText(outputPath & outputFile & ".html")
         file.WriteLine(HTML)
         file.Close()
 
         ' The player and skin are copied next to the page, overwriting older copies, because the
         ' page refers to them by bare name.
-        System.IO.File.Copy(Application.StartupPath & "\FLVPlayer.swf", moutpoutpath & "\FLVPlayer.swf", True)
-        System.IO.File.Copy(Application.StartupPath & "\Skin.swf", moutpoutpath & "\Skin.swf", True)
+        System.IO.File.Copy(Application.StartupPath & "\FLVPlayer.swf", outputPath & "\FLVPlayer.swf", True)
+        System.IO.File.Copy(Application.StartupPath & "\Skin.swf", outputPath & "\Skin.swf", True)
 
     End Sub
 
@@ -1210,9 +1202,9 @@ Public Class main
     ''' visible, and it is kept on top of other windows.
     ''' </summary>
     Private Sub StartHookMouse()
-        coucou = New UserActivityHook
-        coucou.OnMouseActivity = New System.Windows.Forms.MouseEventHandler(AddressOf MouseMoved)
-        coucou.Start()
+        mouseHook = New UserActivityHook
+        mouseHook.OnMouseActivity = New System.Windows.Forms.MouseEventHandler(AddressOf MouseMoved)
+        mouseHook.Start()
         ' released starts True so the animation timer can hide the overlay until a button is
         ' pressed.
         released = True
@@ -1226,7 +1218,7 @@ Public Class main
     End Sub
 
     Private Sub StopMouseHook()
-        coucou.Stop()
+        mouseHook.Stop()
         TimerMouseAnim.Enabled = False
         MouseVision.Close()
     End Sub
@@ -1368,12 +1360,12 @@ Public Class main
     ''' released, or switches to image 9 while the button is still held.
     ''' </summary>
     Private Sub TimerMouseAnim_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerMouseAnim.Tick
-        Dim mappi As New PointAPI
+        Dim cursorPoint As New PointAPI
         Dim dateElapsed As System.DateTime = DateTime.Now()
         Dim tsp As TimeSpan = dateElapsed - mouseAnimeElapsed
-        GetCursorPos(mappi)
-        MouseVision.Top = mappi.Y + 10
-        MouseVision.Left = mappi.X + 12
+        GetCursorPos(cursorPoint)
+        MouseVision.Top = cursorPoint.Y + 10
+        MouseVision.Left = cursorPoint.X + 12
         ' tsp.Seconds is only the seconds part (0 to 59), so a gap of 60 s reads as 0.
         If tsp.Seconds >= 1 And released Then
             MouseVision.BackgroundImage = MouseVision.ListMouse.Images.Item(0)
