@@ -147,8 +147,8 @@ Friend Class frmCaptureRectangle
         p = New Drawing.Pen(System.Drawing.Color.Red, 1)
         ' Refresh erases the lines drawn on the previous move before they are drawn again.
         Me.Refresh()
-        Button = CShort(EventArgs.Button \ &H100000)
-        Shift = CShort(System.Windows.Forms.Control.ModifierKeys \ &H10000)
+        Button = EventArgs.Button \ &H100000
+        Shift = System.Windows.Forms.Control.ModifierKeys \ &H10000
         X = EventArgs.X
         Y = EventArgs.Y
         ' Line1 is the top edge, Line2 the left, Line3 the right and Line4 the bottom. All run

@@ -146,7 +146,7 @@ Module ini
         Dim tableau As New ArrayList
 
         'Octet dans lequel on récupère les sections
-        Dim Sections(32768) As Byte
+        Dim Sections(MAX_ENTRY) As Byte
         i = 0
         Dim retourSections As Integer
         'fonction qui nous retourne les headers dans le tableau d’octets
